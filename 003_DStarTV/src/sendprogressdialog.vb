@@ -1,0 +1,131 @@
+Public Class sendprogressdialog
+
+    Public Shared datalength As Integer
+
+    Dim quit As Boolean
+    Dim counter As Integer
+    Dim sendlines As String
+
+    Public Sub sendprogressdialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Lets the background worker update the progress bar, data monitor and picture directly.
+        Control.CheckForIllegalCrossThreadCalls = False
+
+        realtxpic.Image = dstartvmainform.realimage
+        sendport.BaudRate = dstartvmainform.baudrate
+        realtxpic.Image = dstartvmainform.realimage
+
+        sendport.BaudRate = dstartvmainform.baudrate
+
+
+        If dstartvmainform.handshaking = "none" Then
+            sendport.Handshake = IO.Ports.Handshake.None
+        Else : sendport.Handshake = IO.Ports.Handshake.XOnXOff
+        End If
+
+        sendport.PortName = dstartvmainform.liveport
+        sendlines = ""
+        sendlines = dstartvmainform.ToBase64(dstartvmainform.imagestore)
+
+        BackgroundWorker1.RunWorkerAsync()
+
+    End Sub
+
+    Public Sub sendimage()
+        Dim filelines(100000) As String 'our lines from thr file whcih we'll send via UART
+        sendport.Open()
+        Dim fulllength As Integer = Len(sendlines)
+        progress.Maximum = fulllength
+        Dim lengthstring As String
+        Dim initstring As String = "DStarTV " + dstartvmainform.callsign + "."
+        lengthstring = CType(fulllength, String)
+        ' Pads with dashes so prefix and length fill 25 characters, then ends with a backslash. A
+        ' 14-character prefix and length 1234 give 7 dashes, 26 characters in all; a longer prefix
+        ' is not cut.
+        initstring = initstring.PadRight(25 - Len(lengthstring), "-"c)
+        initstring = initstring + lengthstring + "\"
+        senddata(initstring)
+        Dim finishdata As Integer = Len(sendlines)
+
+        ' counter is a field, so setting it to finishdata here or from abortbutton ends the loop
+        ' after the current character.
+        For counter = 1 To finishdata
+            Dim charlen As String
+            charlen = Mid(sendlines, counter, 1)
+            Try
+                senddata(charlen)
+                broadcastdatamonitor.AppendText(charlen)
+                progress.Increment(1)
+                If quit = True Then 'if we've pressed the cancel button...
+                    counter = finishdata
+                    sendport.Write("*abort*")
+                End If
+            Catch ex As Exception
+                ' Any failure stops sending without reporting it.
+                counter = finishdata
+            End Try
+        Next
+        progress.Value = 0
+        realtxpic.Image.Dispose()
+    End Sub
+
+    Public Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        sendimage()
+        BackgroundWorker1.CancelAsync()
+
+        ' The end marker goes out only on a normal finish; an abort sends its own markers instead.
+        If quit = False Then
+            senddata("*eof*")
+        End If
+
+        sendport.Close()
+        Me.Close()
+        Me.Dispose()
+
+    End Sub
+
+    Private Sub abortbutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles abortbutton.Click
+        counter = Len(sendlines)
+        BackgroundWorker1.CancelAsync()
+
+        quit = True
+        senddata("***********")
+        sendport.Close()
+
+        Me.Close()
+        Me.Dispose()
+
+    End Sub
+
+
+    Private Sub realtxpic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles realtxpic.Click
+
+    End Sub
+
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes one character at a time with packetdelay milliseconds after each, opening the port if
+    ''' needed. A character whose write fails is skipped silently.
+    ''' </summary>
+    Public Sub senddata(ByVal txdata As String)
+        Dim lencouter As Integer
+        Dim lenofdata As Integer = Len(txdata)
+        If sendport.IsOpen = False Then
+            sendport.Open()
+        End If
+
+        For lencouter = 1 To lenofdata
+            Try
+                sendport.Write(Mid(txdata, lencouter, 1))
+                Threading.Thread.Sleep(dstartvmainform.packetdelay)
+                broadcastdatamonitor.AppendText((Mid(txdata, lencouter, 1)))
+            Catch ex As Exception
+            End Try
+        Next
+
+    End Sub
+
+
+End Class
