@@ -2,21 +2,21 @@ using System;
 using System.Windows.Forms;
 using System.Runtime.InteropServices;
 
-namespace AxBelvoVik
+namespace AxAVSIconfClientLib
 {
 	/// <summary>
 	///Wrapper for interface 'IAVSIconfClientEvents' which contains more than one event. The user can register for the events 
 	///he needs from the interface. Interface for all events located in library 'DRAMEVANIconfClient'
 	/// </summary>
 	[ClassInterface(ClassInterfaceType.None)]
-	public class AxDRAMEVANIconfClientEventMulticaster : BelvoVik.IAVSIconfClientEvents
+	public class AxDRAMEVANIconfClientEventMulticaster : AVSIconfClientLib.IAVSIconfClientEvents
 	{
 		#region Member variables
-		private AxDRAMEVANIconfClient parent;
+		private AxAVSIconfClient parent;
 		#endregion Member variables
 
 		#region Constructor
-		public AxDRAMEVANIconfClientEventMulticaster(AxDRAMEVANIconfClient parent)
+		public AxDRAMEVANIconfClientEventMulticaster(AxAVSIconfClient parent)
 		{
 			this.parent = parent;
 		}

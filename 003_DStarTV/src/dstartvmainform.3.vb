@@ -315,6 +315,7 @@ Partial Public Class dstartvmainform
         comportstatus.Text = liveport
 
         SerialPort1.BaudRate = baudrate
+        DStarTVStubs.SerialEvents.Attach(SerialPort1)
         connected = False
         sendbutton.Enabled = False
         ' connected was just set False, so at load the status always shows Disconnected.

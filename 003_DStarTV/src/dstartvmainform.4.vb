@@ -774,4 +774,30 @@ Partial Public Class dstartvmainform
             Application.Restart()
         End If
     End Sub
+    Private Sub DStarTVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DStarTVToolStripMenuItem.Click
+        webdialog.ShowDialog()
+    End Sub
+
+    Private Sub ToolbarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolbarToolStripMenuItem.Click
+        ' quit saves ToolStrip1.Visible under "toolbar" and Load reads it back.
+        ToolStrip1.Visible = Not ToolStrip1.Visible
+        ToolbarToolStripMenuItem.Checked = ToolStrip1.Visible
+    End Sub
+
+    Private Sub capturebutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles capturebutton.Click
+        ' A still of the received stream goes into the autosave folder, named by date and time as
+        ' record_Click names its recording.
+        Dim capturefile As String
+        capturefile = autosavefolder & "" & CStr(System.DateTime.Now.Year) & CStr(System.DateTime.Now.Month).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Day).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Hour).PadLeft(2, "0"c) & _
+                CStr(System.DateTime.Now.Minute).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Second).PadLeft(2, "0"c) & ".jpg"
+        rxvideo.avsClientCaptureImage(capturefile)
+    End Sub
+
+    Private Sub Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
+
+    End Sub
+
+    Private Sub txlbl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txlbl.Click
+
+    End Sub
 End Class

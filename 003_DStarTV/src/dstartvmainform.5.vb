@@ -713,4 +713,242 @@ Partial Public Class dstartvmainform
         Next
     End Sub
 
+    Public Sub delay(ByVal ms As Integer) 'Wait for ms milliseconds while the form keeps handling events
+        Dim waituntil As Date = DateTime.Now.AddMilliseconds(ms)
+        Do While DateTime.Now < waituntil
+            My.Application.DoEvents()
+            Threading.Thread.Sleep(1)
+        Loop
+    End Sub
+
+    Public Sub idpoweron() 'Power the ID1 on and initialise it behind the init dialog
+        initsequence = True 'Replies are read but not decoded until the init is done
+        id1initdialog.id1progress.Value = 0
+        id1initdialog.Show()
+        setpoweron() 'Wake the ID1 up and power it on
+        poweron = True 'It is powered from here on, so a reply batch does not drop back to broadcast
+        id1initdialog.id1progress.Increment(1)
+        delay(20)
+        readpoweron() 'Read the power state back
+        id1initdialog.id1progress.Increment(1)
+        delay(20)
+        allstatus() 'Get the status readouts
+        id1initdialog.id1progress.Increment(1)
+        delay(20)
+        dcsreadout() 'Get the DCS readout
+        id1initdialog.id1progress.Increment(1)
+        delay(20)
+        getid() 'Get the ID
+        id1initdialog.id1progress.Increment(1)
+        delay(20)
+        getmemorychans() 'Read the memory channels, 154 steps of the progress bar
+        id1initdialog.id1progress.Increment(2)
+        delay(20)
+        initsequence = False 'Decode replies again
+        id1initdialog.Close()
+        getmycall() 'The reply starts the MYCALL and callsign check
+    End Sub
+
+    Public Sub requesttxinhibit() 'Request the TX inhibit state
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H1A 'Settings
+        id1k(6) = &H5 'TX inhibit
+        id1k(7) = &H0
+        id1k(8) = poa
+        SerialPort1.Write(id1k, 1, 8)
+    End Sub
+
+    Public Sub requestvfo() 'Request VFO or memory mode
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H1A 'Settings
+        id1k(6) = &H4 'VFO/MEM
+        id1k(7) = &H3
+        id1k(8) = poa
+        SerialPort1.Write(id1k, 1, 8)
+    End Sub
+
+    Public Sub requestpowerlevel() 'Request the TX power level
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H14 'Levels
+        id1k(6) = &HA 'TX power
+        id1k(7) = poa
+        SerialPort1.Write(id1k, 1, 7)
+    End Sub
+
+    Public Sub requestts() 'Request the tuning step
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H10 'Tuning step
+        id1k(6) = poa
+        SerialPort1.Write(id1k, 1, 6)
+    End Sub
+
+    Public Sub setddmode() 'Set the mode to DD
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H6 'Set mode
+        id1k(6) = &HD1 'DD
+        id1k(7) = poa
+        SerialPort1.Write(id1k, 1, 7)
+    End Sub
+
+    Public Sub settxinhibiton() 'Set TX inhibit on
+        settxinhibit(&H0)
+    End Sub
+
+    Public Sub settxinhibitoff() 'Set TX inhibit off
+        settxinhibit(&H1)
+    End Sub
+
+    Private Sub settxinhibit(ByVal state As Byte) 'Set TX inhibit (0 on, 1 off) and read it back so the display follows the radio
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H1A 'Settings
+        id1k(6) = &H5 'TX inhibit
+        id1k(7) = &H0
+        id1k(8) = state
+        id1k(9) = poa
+        SerialPort1.Write(id1k, 1, 9)
+        delay(5)
+        requesttxinhibit()
+    End Sub
+
+    Public Sub setmycall(ByVal mycall As String) 'Write the callsign as the ID1's MYCALL, nine bytes padded with spaces as the reply reads them back
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H1D 'DV cmd
+        id1k(6) = &H3 'MYCALL
+        mycall = Strings.Left(mycall, 9).PadRight(9, " "c)
+        For numcalls As Integer = 1 To 9
+            id1k(6 + numcalls) = Asc(Mid(mycall, numcalls, 1))
+        Next
+        id1k(16) = poa
+        SerialPort1.Write(id1k, 1, 16)
+    End Sub
+
+    Public Sub setfrequency(ByVal mhz As Double) 'Tune the ID1: five BCD bytes, least significant first, as command 3 reads them
+        Dim digits As String = Math.Round(mhz * 1000000).ToString("0000000000")
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H5 'Set frequency
+        For place As Integer = 0 To 4
+            id1k(6 + place) = Convert.ToByte(Mid(digits, 9 - 2 * place, 2), 16)
+        Next
+        id1k(11) = poa
+        SerialPort1.Write(id1k, 1, 11)
+        delay(5)
+        requestfrequency() 'So the display follows the radio
+    End Sub
+
+    Public Sub setts(ByVal stepcode As Byte) 'Set the tuning step (the codes of the command-16 reply)
+        pa = &HFE 'Get the preamble
+        poa = &HFD 'Get the postamble
+        controller = &H7F 'Get the address of the controller ("PC")
+        txcvr = &H1 'Get the ID1 address
+        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = pa
+        id1k(3) = txcvr
+        id1k(4) = controller
+        id1k(5) = &H10 'Tuning step
+        id1k(6) = stepcode
+        id1k(7) = poa
+        SerialPort1.Write(id1k, 1, 7)
+    End Sub
+
+    Private Sub tune_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tune.Click 'Tune to the MHz typed in
+        Dim mhz As Double
+        If Double.TryParse(tunefreq.Text, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, mhz) AndAlso mhz > 0 Then
+            setfrequency(mhz)
+        End If
+    End Sub
+
+    Private Sub tuneupbutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tuneupbutton.Click 'One step up
+        tunebystep(1)
+    End Sub
+
+    Private Sub tunedownbutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tunedownbutton.Click 'One step down
+        tunebystep(-1)
+    End Sub
+
+    Private Sub tunebystep(ByVal direction As Integer) 'The frequency shown plus or minus the step chosen in stepcombo
+        Dim stepskhz() As Double = {5, 6.25, 10, 12.5, 20, 25, 50, 100} 'In the order of stepcombo
+        Dim mhz As Double
+        If stepcombo.SelectedIndex < 0 Then Exit Sub
+        If Double.TryParse(id1freqdisplay.Text, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, mhz) AndAlso mhz > 0 Then
+            setfrequency(mhz + direction * stepskhz(stepcombo.SelectedIndex) / 1000)
+        End If
+    End Sub
+
+    Private Sub stepcombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles stepcombo.SelectedIndexChanged 'Set the ID1 tuning step
+        Dim stepcodes() As Byte = {0, 7, 1, 2, 3, 4, 5, 6} 'The reverse of the command-16 table in id1datareceived
+        If stepcombo.SelectedIndex >= 0 And SerialPort1.IsOpen Then
+            setts(stepcodes(stepcombo.SelectedIndex))
+        End If
+    End Sub
+
+    Private Sub id1freqdisplay_Click(ByVal sender As Object, ByVal e As EventArgs) Handles id1freqdisplay.Click 'Read the frequency again
+        requestfrequency()
+    End Sub
+
+    Private Sub ID1VersionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ID1VersionToolStripMenuItem.Click 'Show the ID1 firmware
+        firmware = ""
+        getid()
+        Dim waituntil As Date = DateTime.Now.AddSeconds(2)
+        Do While firmware = "" And DateTime.Now < waituntil
+            delay(10)
+        Loop
+        MsgBox(firmware, MsgBoxStyle.Information, "ID-1 Version")
+    End Sub
+
 End Class

@@ -7,8 +7,6 @@ Public Class sendprogressdialog
     Dim sendlines As String
 
     Public Sub sendprogressdialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Lets the background worker update the progress bar, data monitor and picture directly.
-        Control.CheckForIllegalCrossThreadCalls = False
 
         realtxpic.Image = dstartvmainform.realimage
         sendport.BaudRate = dstartvmainform.baudrate
@@ -34,7 +32,7 @@ Public Class sendprogressdialog
         Dim filelines(100000) As String 'our lines from thr file whcih we'll send via UART
         sendport.Open()
         Dim fulllength As Integer = Len(sendlines)
-        progress.Maximum = fulllength
+        Me.Invoke(Sub() progress.Maximum = fulllength)
         Dim lengthstring As String
         Dim initstring As String = "DStarTV " + dstartvmainform.callsign + "."
         lengthstring = CType(fulllength, String)
@@ -53,8 +51,7 @@ Public Class sendprogressdialog
             charlen = Mid(sendlines, counter, 1)
             Try
                 senddata(charlen)
-                broadcastdatamonitor.AppendText(charlen)
-                progress.Increment(1)
+                BackgroundWorker1.ReportProgress(1, charlen)
                 If quit = True Then 'if we've pressed the cancel button...
                     counter = finishdata
                     sendport.Write("*abort*")
@@ -64,8 +61,6 @@ Public Class sendprogressdialog
                 counter = finishdata
             End Try
         Next
-        progress.Value = 0
-        realtxpic.Image.Dispose()
     End Sub
 
     Public Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
@@ -78,9 +73,24 @@ Public Class sendprogressdialog
         End If
 
         sendport.Close()
+
+    End Sub
+
+    ''' <summary>
+    ''' The worker's progress and its end are handled here, on the dialog's thread, because Mono's
+    ''' controls hang when the worker thread touches them.
+    ''' </summary>
+    Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+        broadcastdatamonitor.AppendText(e.UserState)
+        progress.Increment(e.ProgressPercentage)
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If IsDisposed Then Exit Sub
+        progress.Value = 0
+        realtxpic.Image.Dispose()
         Me.Close()
         Me.Dispose()
-
     End Sub
 
     Private Sub abortbutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles abortbutton.Click
@@ -120,7 +130,7 @@ Public Class sendprogressdialog
             Try
                 sendport.Write(Mid(txdata, lencouter, 1))
                 Threading.Thread.Sleep(dstartvmainform.packetdelay)
-                broadcastdatamonitor.AppendText((Mid(txdata, lencouter, 1)))
+                BackgroundWorker1.ReportProgress(0, Mid(txdata, lencouter, 1))
             Catch ex As Exception
             End Try
         Next

@@ -15,86 +15,86 @@ namespace DalteDor {
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(224)]
-        void dramevanSetKeyFrameInterval([In()] int interval);
+        void avsSetKeyFrameInterval([In()] int interval);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(229)]
-        bool dramevanStartCamPreview([In()] int videosize, [In()] bool stream, [In()] int videoport);
+        bool avsStartCamPreview([In()] int videosize, [In()] bool stream, [In()] int videoport);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(230)]
-        bool dramevanStopCamPreview();
+        bool avsStopCamPreview();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(225)]
-        int dramevanGetVideoSizeCount();
+        int avsGetVideoSizeCount();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(226)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanGetVideoSizeName([In()] int index);
+        string avsGetVideoSizeName([In()] int index);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(228)]
-        bool dramevanCaptureSingleFrame([In()] [MarshalAs(UnmanagedType.BStr)] string filename);
+        bool avsCaptureSingleFrame([In()] [MarshalAs(UnmanagedType.BStr)] string filename);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(231)]
-        bool dramevanSelectVideoDevice([In()] int index);
+        bool avsSelectVideoDevice([In()] int index);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(233)]
-        void dramevanAcceptRequest([In()] int socketHandle, [In()] [MarshalAs(UnmanagedType.BStr)] string myID);
+        void avsAcceptRequest([In()] int socketHandle, [In()] [MarshalAs(UnmanagedType.BStr)] string myID);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(234)]
-        void dramevanRejectRequest([In()] int authHandle);
+        void avsRejectRequest([In()] int authHandle);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(235)]
-        void dramevanDisconnectClient([In()] int Handle, [In()] bool disconnectall);
+        void avsDisconnectClient([In()] int Handle, [In()] bool disconnectall);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(238)]
-        void dramevanSendChatMessage([In()] [MarshalAs(UnmanagedType.BStr)] string messageToSend, [In()] int socketHandle);
+        void avsSendChatMessage([In()] [MarshalAs(UnmanagedType.BStr)] string messageToSend, [In()] int socketHandle);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(227)]
-        void dramevanShareImg([In()] [MarshalAs(UnmanagedType.BStr)] string imgFile, [In()] int socketHandle);
+        void avsShareImg([In()] [MarshalAs(UnmanagedType.BStr)] string imgFile, [In()] int socketHandle);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(240)]
-        void dramevanShowDeviceConfigurationDialog();
+        void avsShowDeviceConfigurationDialog();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(244)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanGetDeviceList();
+        string avsGetDeviceList();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(220)]
-        bool dramevanStartRecordingVideoStream([In()] [MarshalAs(UnmanagedType.BStr)] string filename, [In()] int Compressor);
+        bool avsStartRecordingVideoStream([In()] [MarshalAs(UnmanagedType.BStr)] string filename, [In()] int Compressor);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(249)]
-        void dramevanStopRecordingVideoStream();
+        void avsStopRecordingVideoStream();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(250)]
-        int dramevanGetCompressionCodecCount();
+        int avsGetCompressionCodecCount();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(251)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanGetCompressionCodecDesc([In()] int index);
+        string avsGetCompressionCodecDesc([In()] int index);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(221)]
-        void dramevanSetInitialKeyFrameCounter([In()] int Value);
+        void avsSetInitialKeyFrameCounter([In()] int Value);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(222)]
-        void dramevanCall(
+        void avsCall(
                     [In()] [MarshalAs(UnmanagedType.BStr)] string ip, 
                     [In()] int port, 
                     [In()] int audioPort, 
@@ -108,97 +108,97 @@ namespace DalteDor {
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(255)]
-        int dramevanGetAudioInDeviceCount();
+        int avsGetAudioInDeviceCount();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(256)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanGetAudioInDeviceName([In()] int index);
+        string avsGetAudioInDeviceName([In()] int index);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(260)]
-        void dramevanCentralRegister([In()] int userid, [In()] int password);
+        void avsCentralRegister([In()] int userid, [In()] int password);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(262)]
-        void dramevanCentralLogout([In()] [MarshalAs(UnmanagedType.BStr)] string userid, [In()] [MarshalAs(UnmanagedType.BStr)] string password);
+        void avsCentralLogout([In()] [MarshalAs(UnmanagedType.BStr)] string userid, [In()] [MarshalAs(UnmanagedType.BStr)] string password);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(263)]
-        void dramevanViewUserStream([In()] [MarshalAs(UnmanagedType.BStr)] string userid, [In()] [MarshalAs(UnmanagedType.BStr)] string url);
+        void avsViewUserStream([In()] [MarshalAs(UnmanagedType.BStr)] string userid, [In()] [MarshalAs(UnmanagedType.BStr)] string url);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(264)]
-        void dramevanCentralLogin(
+        void avsCentralLogin(
                     [In()] [MarshalAs(UnmanagedType.BStr)] string userid, 
                     [In()] [MarshalAs(UnmanagedType.BStr)] string password, 
                     [In()] [MarshalAs(UnmanagedType.BStr)] string url);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(265)]
-        void dramevanGetUserList([In()] [MarshalAs(UnmanagedType.BStr)] string myuserid);
+        void avsGetUserList([In()] [MarshalAs(UnmanagedType.BStr)] string myuserid);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(267)]
-        void dramevanCentralSaveProfileImage([In()] [MarshalAs(UnmanagedType.BStr)] string userid, [In()] [MarshalAs(UnmanagedType.BStr)] string password);
+        void avsCentralSaveProfileImage([In()] [MarshalAs(UnmanagedType.BStr)] string userid, [In()] [MarshalAs(UnmanagedType.BStr)] string password);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(268)]
-        void dramevanCentralGetProfile([In()] [MarshalAs(UnmanagedType.BStr)] string userid);
+        void avsCentralGetProfile([In()] [MarshalAs(UnmanagedType.BStr)] string userid);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(274)]
-        bool dramevanValidateIpAddress([In()] [MarshalAs(UnmanagedType.BStr)] string ipAddress);
+        bool avsValidateIpAddress([In()] [MarshalAs(UnmanagedType.BStr)] string ipAddress);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(275)]
-        void dramevanCentralChangeStatus([In()] [MarshalAs(UnmanagedType.BStr)] string newStatus);
+        void avsCentralChangeStatus([In()] [MarshalAs(UnmanagedType.BStr)] string newStatus);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(279)]
-        bool dramevanOpenAudioIn(
+        bool avsOpenAudioIn(
                     [In()] int deviceIndex, 
                     [In()] [MarshalAs(UnmanagedType.BStr)] string format, 
                     [In()] int audioPort);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(280)]
-        bool dramevanCloseAudioIn();
+        bool avsCloseAudioIn();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(241)]
-        void dramevanLog([In()] bool Enabled);
+        void avsLog([In()] bool Enabled);
 
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(217)]
-        int dramevanGetVideoCaptureDeviceCount();
+        int avsGetVideoCaptureDeviceCount();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(218)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanGetVideoCaptureDeviceName([In()] int index);
+        string avsGetVideoCaptureDeviceName([In()] int index);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(219)]
-        void dramevanSetEncoderCompressionLevel([In()] int compression);
+        void avsSetEncoderCompressionLevel([In()] int compression);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(223)]
-        void dramevanPauseStream([In()] bool video, [In()] bool audio);
+        void avsPauseStream([In()] bool video, [In()] bool audio);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(232)]
-        void dramevanSetAudioOnlyMode([In()] bool Enabled);
+        void avsSetAudioOnlyMode([In()] bool Enabled);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(237)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanGetVersion();
+        string avsGetVersion();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(239)]
-        bool dramevanOpenAudioInEx(
+        bool avsOpenAudioInEx(
                     [In()] int deviceIndex, 
                     [In()] [MarshalAs(UnmanagedType.BStr)] string format, 
                     [In()] int audioPort, 
@@ -212,29 +212,29 @@ namespace DalteDor {
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(236)]
-        int dramevanGetNumConnectedClients();
+        int avsGetNumConnectedClients();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(242)]
-        void dramevanRestartFiltergraph();
+        void avsRestartFiltergraph();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(243)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanSelectAudioCodec();
+        string avsSelectAudioCodec();
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(245)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        string dramevanSetAudioCodec([In()] [MarshalAs(UnmanagedType.BStr)] string codecString);
+        string avsSetAudioCodec([In()] [MarshalAs(UnmanagedType.BStr)] string codecString);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(246)]
-        void dramevanStartMotionDetection([In()] int sensitivity);
+        void avsStartMotionDetection([In()] int sensitivity);
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(247)]
-        void dramevanStopMotionDetection();
+        void avsStopMotionDetection();
     }
     
     /// <summary>

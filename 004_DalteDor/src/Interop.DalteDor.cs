@@ -275,5 +275,41 @@ namespace DalteDor {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(247)]
         public virtual extern void avsStopMotionDetection();
+
+        public virtual extern event IAVSIconfServerEvents_OnActivateEventHandler OnActivate;
+
+        public virtual extern event IAVSIconfServerEvents_OnClickEventHandler OnClick;
+
+        public virtual extern event IAVSIconfServerEvents_OnCreateEventHandler OnCreate;
+
+        public virtual extern event IAVSIconfServerEvents_OnDblClickEventHandler OnDblClick;
+
+        public virtual extern event IAVSIconfServerEvents_OnDestroyEventHandler OnDestroy;
+
+        public virtual extern event IAVSIconfServerEvents_OnDeactivateEventHandler OnDeactivate;
+
+        public virtual extern event IAVSIconfServerEvents_OnKeyPressEventHandler OnKeyPress;
+
+        public virtual extern event IAVSIconfServerEvents_OnPaintEventHandler OnPaint;
+
+        public virtual extern event IAVSIconfServerEvents_OnAuthorizationRequestReceivedEventHandler OnAuthorizationRequestReceived;
+
+        public virtual extern event IAVSIconfServerEvents_OnChatMessageReceivedEventHandler OnChatMessageReceived;
+
+        public virtual extern event IAVSIconfServerEvents_OnSocketEventEventHandler OnSocketEvent;
+
+        public virtual extern event IAVSIconfServerEvents_OnLoginResponseEventHandler OnLoginResponse;
+
+        public virtual extern event IAVSIconfServerEvents_OnDisconnectedFromcentralServerEventHandler OnDisconnectedFromcentralServer;
+
+        public virtual extern event IAVSIconfServerEvents_OnConnectedToCentralServerEventHandler OnConnectedToCentralServer;
+
+        public virtual extern event IAVSIconfServerEvents_OnCentralServerUnavailableEventHandler OnCentralServerUnavailable;
+
+        public virtual extern event IAVSIconfServerEvents_OnViewUserStreamResponseEventHandler OnViewUserStreamResponse;
+
+        public virtual extern event IAVSIconfServerEvents_OnMotionDetectedEventHandler OnMotionDetected;
+
+        public virtual extern event IAVSIconfServerEvents_OnNoMotionDetectedEventHandler OnNoMotionDetected;
     }
 }
