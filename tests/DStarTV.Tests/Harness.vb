@@ -49,6 +49,11 @@ Public Class UiThread
         Return result
     End Function
 
+    ''' <summary>Starts the step on the UI thread without waiting, for steps that open a modal dialog.</summary>
+    Public Sub Begin(ByVal steps As Action)
+        host.BeginInvoke(New MethodInvoker(Sub() steps()))
+    End Sub
+
     Public Sub Run(ByVal steps As Action)
         [Get](Function()
                   steps()
@@ -170,6 +175,14 @@ Public Class TestStation
         Dim bytes As Byte() = Text.Encoding.GetEncoding(28591).GetBytes(data)
         farport.Write(bytes, 0, bytes.Length)
         farport.Flush()
+    End Sub
+
+    ''' <summary>What the other station sends, in pieces as a radio link delivers it.</summary>
+    Public Sub SendSlowly(ByVal data As String)
+        For start As Integer = 0 To data.Length - 1 Step 16
+            Send(data.Substring(start, Math.Min(16, data.Length - start)))
+            Thread.Sleep(5)
+        Next
     End Sub
 
     ''' <summary>Waits until what reached the other station holds the text; returns all that reached it.</summary>

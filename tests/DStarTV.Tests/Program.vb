@@ -13,10 +13,10 @@ Public Module Program
     End Function
 
     ''' <summary>Starts the program's main window on a fresh settings store, as a new user would.</summary>
-    Public Sub Start(ByVal ui As UiThread, Optional ByVal settings As String = "")
+    Public Sub Start(ByVal ui As UiThread, Optional ByVal settings As String = "", Optional ByVal keep As Boolean = False)
         ui.Run(Sub()
                    Try
-                       DeleteSetting("DStarTV")
+                       If Not keep Then DeleteSetting("DStarTV")
                    Catch ex As Exception
                    End Try
                    For Each pair As String In settings.Split(";"c)
@@ -25,4 +25,39 @@ Public Module Program
                    MainForm().Show()
                End Sub)
     End Sub
+
+    ''' <summary>A picture as the program sends it: JPEG bytes.</summary>
+    Public Function Jpeg(ByVal colour As Color) As Byte()
+        Using picture As New Bitmap(48, 48), stream As New IO.MemoryStream()
+            Using g As Graphics = Graphics.FromImage(picture)
+                g.Clear(colour)
+            End Using
+            picture.Save(stream, Imaging.ImageFormat.Jpeg)
+            Return stream.ToArray()
+        End Using
+    End Function
+
+    ''' <summary>The block checksum the receiver compares: CRC-16 (reflected 0x8005, start FFFF) as uppercase hex.</summary>
+    Public Function Crc(ByVal block As String) As String
+        Dim value As Integer = &HFFFF
+        For Each c As Char In block
+            value = value Xor AscW(c)
+            For bit As Integer = 1 To 8
+                value = If((value And 1) = 1, (value >> 1) Xor &HA001, value >> 1)
+            Next
+        Next
+        Return value.ToString("X")
+    End Function
+
+    ''' <summary>A broadcast frame as sendprogressdialog builds it.</summary>
+    Public Function BroadcastFrame(ByVal sender As String, ByVal base64 As String) As String
+        Dim header As String = ("DStarTV " & sender & ".").PadRight(25 - Len(CStr(Len(base64))), "-"c)
+        Return header & Len(base64) & "\" & base64 & "*eof*"
+    End Function
+
+    Public Function TempFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "dstartv-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
 End Module

@@ -8,4 +8,31 @@ Public Class StartTests
             Assert.Equal("COM1 9600 NOCALL BROADCAST Disconnected", status)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StartWithoutAnyPortSaysSoAndEnds()
+        Dim empty As String = TempFolder()
+        IO.Directory.SetCurrentDirectory(empty)
+        Using ui As New UiThread()
+            ui.Begin(Sub() MainForm().Show())
+            Assert.True(ui.WaitFor(Function() ui.Said("No Com ports!!")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExitSavesTheSettingsAndTheNextStartShowsThem()
+        Using station As New TestStation(False)
+            Using ui As New UiThread()
+                Start(ui, "callsign=G4ABC;autosave=True;baudrate=4800")
+                ui.Run(Sub()
+                           MainForm().ToolbarToolStripMenuItem.PerformClick()
+                           MainForm().ExitToolStripMenuItem.PerformClick()
+                       End Sub)
+            End Using
+            Using ui As New UiThread()
+                Start(ui, keep:=True)
+                Assert.Equal("G4ABC 4800 AUTOSAVE False False", ui.Get(Function() MainForm().callsignstatus.Text & " " & MainForm().baudlabel.Text & " " & MainForm().autosavelabel.Text & " " & MainForm().ToolStrip1.Visible & " " & MainForm().ToolbarToolStripMenuItem.Checked))
+            End Using
+        End Using
+    End Sub
 End Class
