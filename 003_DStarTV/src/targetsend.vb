@@ -61,7 +61,7 @@ Public Class targetsend
             senddata(frame)
             Dim waituntil As Date = DateTime.Now.AddMilliseconds(dstartvmainform.retrydelay)
             Do While DateTime.Now < waituntil And Not stopping
-                received = received & sendport.ReadExisting()
+                If sendport.BytesToRead > 0 Then received = received & sendport.ReadExisting()
                 If InStr(received, reply) Then
                     received = ""
                     Return reply
@@ -86,7 +86,7 @@ Public Class targetsend
             sendport.Write(Mid(txdata, i, 1))
             Threading.Thread.Sleep(dstartvmainform.packetdelay)
         Next
-        BackgroundWorker1.ReportProgress(0, txdata & vbCrLf)
+        BackgroundWorker1.ReportProgress(0, txdata)
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
@@ -97,7 +97,12 @@ Public Class targetsend
             progress.Increment(e.ProgressPercentage)
             statuslabel.Text = e.UserState
         Else
-            targetdatamonitor.AppendText(e.UserState)
+            ' The monitor keeps the last frames and is set whole: Mono can hang scrolling a text
+            ' box (AppendText) while a dialog is still coming up.
+            Dim lines As New List(Of String)(targetdatamonitor.Lines)
+            lines.Add(e.UserState)
+            If lines.Count > 6 Then lines.RemoveRange(0, lines.Count - 6)
+            targetdatamonitor.Lines = lines.ToArray()
         End If
     End Sub
 

@@ -21,6 +21,9 @@ Public Class UiThread
             Sub()
                 host = New Form()
                 Dim handle As IntPtr = host.Handle
+                ' Mono's context for Windows Forms posts through one control, made on the first UI
+                ' thread the process had, which has ended by the next test: post through this one.
+                GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, host)
                 Dim watcher As New System.Windows.Forms.Timer With {.Interval = 50}
                 AddHandler watcher.Tick, AddressOf AnswerMessageBoxes
                 watcher.Start()
@@ -50,9 +53,20 @@ Public Class UiThread
     End Function
 
     ''' <summary>Starts the step on the UI thread without waiting, for steps that open a modal dialog.</summary>
-    Public Sub Begin(ByVal steps As Action)
-        host.BeginInvoke(New MethodInvoker(Sub() steps()))
-    End Sub
+    Public Function Begin(ByVal steps As Action) As Thread
+        ' Invoke from a helper thread: Mono runs no further BeginInvoke calls while one is in a
+        ' modal dialog's loop, but it does run Invoke calls.
+        Dim helper As New Thread(
+            Sub()
+                Try
+                    Run(steps)
+                Catch ex As Exception
+                End Try
+            End Sub)
+        helper.IsBackground = True
+        helper.Start()
+        Return helper
+    End Function
 
     Public Sub Run(ByVal steps As Action)
         [Get](Function()

@@ -19,6 +19,10 @@ Public Module Program
                        If Not keep Then DeleteSetting("DStarTV")
                    Catch ex As Exception
                    End Try
+                   ' A new start is a new process: the form's Shared fields start empty again.
+                   For Each field As Reflection.FieldInfo In GetType(dstartvmainform).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public)
+                       If Not field.FieldType.IsArray And field.Name <> "_extender" Then field.SetValue(Nothing, If(field.FieldType.IsValueType, Activator.CreateInstance(field.FieldType), Nothing))
+                   Next
                    For Each pair As String In settings.Split(";"c)
                        If pair <> "" Then SaveSetting("DStarTV", "mainsettings", pair.Split("="c)(0), pair.Split("="c)(1))
                    Next
