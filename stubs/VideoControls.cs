@@ -305,7 +305,8 @@ namespace DStarTVStubs
         public void avsClientCaptureImage(string toFileName)
         {
             using (Bitmap picture = StandInFrame.Draw(240, 240, ++frame))
-                picture.Save(toFileName, System.Drawing.Imaging.ImageFormat.Jpeg);
+            using (FileStream file = File.Create(toFileName))
+                picture.Save(file, System.Drawing.Imaging.ImageFormat.Jpeg);
             events.Raise<AVSIconfClientLib.IAVSIconfClientEvents>(sink => sink.OnImageCaptured(toFileName));
         }
 

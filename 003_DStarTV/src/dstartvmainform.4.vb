@@ -788,7 +788,7 @@ Partial Public Class dstartvmainform
         ' A still of the received stream goes into the autosave folder, named by date and time as
         ' record_Click names its recording.
         Dim capturefile As String
-        capturefile = autosavefolder & "" & CStr(System.DateTime.Now.Year) & CStr(System.DateTime.Now.Month).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Day).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Hour).PadLeft(2, "0"c) & _
+        capturefile = autosavefolder & "\" & CStr(System.DateTime.Now.Year) & CStr(System.DateTime.Now.Month).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Day).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Hour).PadLeft(2, "0"c) & _
                 CStr(System.DateTime.Now.Minute).PadLeft(2, "0"c) & CStr(System.DateTime.Now.Second).PadLeft(2, "0"c) & ".jpg"
         rxvideo.avsClientCaptureImage(capturefile)
     End Sub

@@ -21,9 +21,6 @@ Public Class UiThread
             Sub()
                 host = New Form()
                 Dim handle As IntPtr = host.Handle
-                ' Mono's context for Windows Forms posts through one control, made on the first UI
-                ' thread the process had, which has ended by the next test: post through this one.
-                GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, host)
                 Dim watcher As New System.Windows.Forms.Timer With {.Interval = 50}
                 AddHandler watcher.Tick, AddressOf AnswerMessageBoxes
                 watcher.Start()
@@ -43,6 +40,9 @@ Public Class UiThread
         host.Invoke(New MethodInvoker(
             Sub()
                 Try
+                    ' Mono's context for Windows Forms posts through one control, made on the
+                    ' first UI thread the process had, which has ended by the next test.
+                    GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, host)
                     result = steps()
                 Catch ex As Exception
                     failure = ex
@@ -95,12 +95,11 @@ Public Class UiThread
             SyncLock Messages
                 Messages.Add(said)
             End SyncLock
+            Dim pressed As Button = Nothing
             For Each button As Control In box.Controls
-                If TypeOf button Is Button AndAlso button.Text.Replace("&", "") = Answer Then
-                    CType(button, Button).PerformClick()
-                    Exit For
-                End If
+                If TypeOf button Is Button AndAlso (button.Text.Replace("&", "") = Answer Or (pressed Is Nothing And button.Text.Replace("&", "") = "OK")) Then pressed = CType(button, Button)
             Next
+            If pressed IsNot Nothing Then pressed.PerformClick()
         Next
     End Sub
 
@@ -221,7 +220,8 @@ Public Class TestStation
 
     ''' <summary>What the radio sends on its own: a line of hex bytes into radio.in.</summary>
     Public Sub Radio(ByVal hexbytes As String)
-        File.AppendAllText(Path.Combine(Folder, "radio.in"), hexbytes & vbLf)
+        Dim writer As Process = Process.Start(New ProcessStartInfo("sh", "-c 'echo " & hexbytes & " > radio.in'") With {.UseShellExecute = False, .WorkingDirectory = Folder})
+        writer.WaitForExit(5000)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

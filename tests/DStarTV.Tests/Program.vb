@@ -28,6 +28,9 @@ Public Module Program
                    Next
                    MainForm().Show()
                End Sub)
+        ' A user's first click comes well after the window shows (the receive timeout timer
+        ' first ticks 100 ms after it loads).
+        Threading.Thread.Sleep(500)
     End Sub
 
     ''' <summary>A picture as the program sends it: JPEG bytes.</summary>

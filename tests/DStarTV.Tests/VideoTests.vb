@@ -1,0 +1,96 @@
+Public Class VideoTests
+
+    ''' <summary>ID-1 video with the radio control off, a camera and size chosen in Options.</summary>
+    Private Shared Sub StartVideo(ByVal ui As UiThread, ByVal autoconnect As Boolean, ByVal settings As String)
+        Start(ui, settings)
+        ui.Run(Sub()
+                   dstartvmainform.id1control = False
+                   OptionsForm().autoconnect.Checked = autoconnect
+                   MainForm().ID1VideoToolStripMenuItem.PerformClick()
+                   OptionsForm().cbDevices.SelectedIndex = 0
+                   OptionsForm().cbVideoSizes.SelectedIndex = 0
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OptionsListTheStandInDevices()
+        Using station As New TestStation(False), ui As New UiThread()
+            Start(ui)
+            Assert.Equal("Stand-in camera|Stand-in microphone|Stand-in speaker|2", ui.Get(Function() OptionsForm().cbDevices.Items(0) & "|" & OptionsForm().cbAudioInputDevices.Items(0) & "|" & OptionsForm().cbAudioOutputDevices.Items(0) & "|" & OptionsForm().cbRecCodec.Items.Count))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StreamWithoutADeviceOrABadAddressSaysSo()
+        Using station As New TestStation(False), ui As New UiThread()
+            Start(ui)
+            ui.Run(Sub()
+                       dstartvmainform.id1control = False
+                       MainForm().ID1VideoToolStripMenuItem.PerformClick()
+                       OptionsForm().cbDevices.SelectedIndex = -1
+                       MainForm().sendbutton.PerformClick()
+                       MainForm().ip.Text = "300.1.1"
+                       MainForm().cancelrxbutton.PerformClick()
+                   End Sub)
+            Assert.True(ui.Said("Select a video device!"), String.Join("/", ui.Messages))
+            Assert.True(ui.Said("IP Address is invalid."), String.Join("/", ui.Messages) & ui.Get(Function() MainForm().cancelrxbutton.Enabled & MainForm().cancelrxbutton.Text & dstartvmainform.ID1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncomingCallIsAcceptedAndARemoteHangUpPutsTheButtonsBack()
+        Dim folder As String = TempFolder()
+        Using station As New TestStation(False), ui As New UiThread()
+            StartVideo(ui, True, "autosavefolder=" & folder)
+            ui.Run(Sub() MainForm().sendbutton.PerformClick())
+            Assert.True(ui.Get(Function() MainForm().stopstreaming.Visible))
+            Dim ctxname As String = ui.Get(Function() If(Threading.SynchronizationContext.Current Is Nothing, "null", Threading.SynchronizationContext.Current.GetType().Name) & " " & Threading.Thread.CurrentThread.ManagedThreadId)
+            ui.Run(Sub()
+                       MainForm().ip.Text = "127.0.0.1"
+                       MainForm().cancelrxbutton.PerformClick()
+                   End Sub)
+            Assert.True(ui.WaitFor(Function() MainForm().rxvideo.avsClientIsClientConnected() And MainForm().id1disconnect.Visible), ctxname & String.Join("/", ui.Messages) & ui.Get(Function() MainForm().rxvideo.avsClientIsClientConnected() & " " & MainForm().id1disconnect.Visible))
+            ui.Run(Sub() MainForm().capturebutton.PerformClick())
+            Assert.True(ui.WaitFor(Function() IO.Directory.GetFiles(folder).Length = 1), "capture " & ui.Get(Function() MainForm().capturebutton.Enabled & dstartvmainform.autosavefolder))
+            Assert.Matches("^\d{14}\.jpg$", IO.Path.GetFileName(IO.Directory.GetFiles(folder)(0)))
+            ui.Run(Sub() MainForm().txvideo.avsDisconnectClient(0, True))
+            Assert.True(ui.WaitFor(Function() Not MainForm().id1disconnect.Visible And Not MainForm().record.Enabled And MainForm().cancelrxbutton.Enabled), "hangup " & ui.Get(Function() MainForm().id1disconnect.Visible & " " & MainForm().record.Enabled & " " & MainForm().cancelrxbutton.Enabled & MainForm().rxvideo.avsClientIsClientConnected()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncomingCallIsAskedAboutAndNoRejectsIt()
+        Using station As New TestStation(False), ui As New UiThread()
+            StartVideo(ui, False, "callsign=G4ABC")
+            ui.Answer = "No"
+            ui.Run(Sub()
+                       MainForm().sendbutton.PerformClick()
+                       MainForm().ip.Text = "127.0.0.1"
+                       MainForm().cancelrxbutton.PerformClick()
+                   End Sub)
+            Assert.True(ui.WaitFor(Function() ui.Said("Would you like to accept a call from : G4ABC?")))
+            ui.Run(Sub() MainForm().delay(500))
+            Assert.False(ui.Get(Function() MainForm().rxvideo.avsClientIsClientConnected()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecordNeedsACodecThenRecordsIntoTheAutosaveFolder()
+        Dim folder As String = TempFolder()
+        Using station As New TestStation(False), ui As New UiThread()
+            StartVideo(ui, True, "autosavefolder=" & folder)
+            ui.Run(Sub()
+                       OptionsForm().cbRecCodec.SelectedIndex = -1
+                       MainForm().record.Enabled = True
+                       MainForm().record.PerformClick()
+                   End Sub)
+            Assert.True(ui.Said("Please select a recording codec"))
+            ui.Run(Sub()
+                       OptionsForm().cbRecCodec.SelectedIndex = 0
+                       MainForm().record.PerformClick()
+                   End Sub)
+            Assert.Matches("^\d{14}\.avi$", IO.Path.GetFileName(IO.Directory.GetFiles(folder).Single()))
+            Assert.True(ui.Get(Function() MainForm().stoprecord.Enabled And Not MainForm().record.Enabled))
+        End Using
+    End Sub
+End Class
