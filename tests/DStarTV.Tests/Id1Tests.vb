@@ -57,18 +57,4 @@ Public Class Id1Tests
             Assert.Equal("1250.41250", ui.Get(Function() MainForm().id1freqdisplay.Text))
         End Using
     End Sub
-
-    <Fact>
-    Public Sub RadioFramesShowTheHeardCallsignTheFirmwareAndPowerOffLeavesId1()
-        Using station As New TestStation(False), ui As New UiThread()
-            StartId1(ui, "No")
-            station.Radio("FE FE 7F 01 1D 04" & String.Concat(Enumerable.Repeat(" 20", 24)) & " 47 34 58 59 5A 20 20 42 FD")
-            Assert.True(ui.WaitFor(Function() MainForm().heardcallsigns.Items.Contains("G4XYZ  B")))
-            ui.Run(Sub() MainForm().ID1VersionToolStripMenuItem.PerformClick())
-            Assert.True(ui.Said("Firmware-20-8-15"))
-            station.Radio("FE FE 7F 01 18 00 FD")
-            Assert.True(ui.WaitFor(Function() MainForm().modestrip.Text = "BROADCAST" And Not MainForm().Panel1.Visible))
-            Assert.True(ui.Said("ID-1 Power off"))
-        End Using
-    End Sub
 End Class

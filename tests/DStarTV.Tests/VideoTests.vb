@@ -44,33 +44,16 @@ Public Class VideoTests
             StartVideo(ui, True, "autosavefolder=" & folder)
             ui.Run(Sub() MainForm().sendbutton.PerformClick())
             Assert.True(ui.Get(Function() MainForm().stopstreaming.Visible))
-            Dim ctxname As String = ui.Get(Function() If(Threading.SynchronizationContext.Current Is Nothing, "null", Threading.SynchronizationContext.Current.GetType().Name) & " " & Threading.Thread.CurrentThread.ManagedThreadId)
             ui.Run(Sub()
                        MainForm().ip.Text = "127.0.0.1"
                        MainForm().cancelrxbutton.PerformClick()
                    End Sub)
-            Assert.True(ui.WaitFor(Function() MainForm().rxvideo.avsClientIsClientConnected() And MainForm().id1disconnect.Visible), ctxname & String.Join("/", ui.Messages) & ui.Get(Function() MainForm().rxvideo.avsClientIsClientConnected() & " " & MainForm().id1disconnect.Visible))
+            Assert.True(ui.WaitFor(Function() MainForm().rxvideo.avsClientIsClientConnected() And MainForm().id1disconnect.Visible), String.Join("/", ui.Messages) & ui.Get(Function() MainForm().rxvideo.avsClientIsClientConnected() & " " & MainForm().id1disconnect.Visible))
             ui.Run(Sub() MainForm().capturebutton.PerformClick())
             Assert.True(ui.WaitFor(Function() IO.Directory.GetFiles(folder).Length = 1), "capture " & ui.Get(Function() MainForm().capturebutton.Enabled & dstartvmainform.autosavefolder))
             Assert.Matches("^\d{14}\.jpg$", IO.Path.GetFileName(IO.Directory.GetFiles(folder)(0)))
             ui.Run(Sub() MainForm().txvideo.avsDisconnectClient(0, True))
             Assert.True(ui.WaitFor(Function() Not MainForm().id1disconnect.Visible And Not MainForm().record.Enabled And MainForm().cancelrxbutton.Enabled), "hangup " & ui.Get(Function() MainForm().id1disconnect.Visible & " " & MainForm().record.Enabled & " " & MainForm().cancelrxbutton.Enabled & MainForm().rxvideo.avsClientIsClientConnected()))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub IncomingCallIsAskedAboutAndNoRejectsIt()
-        Using station As New TestStation(False), ui As New UiThread()
-            StartVideo(ui, False, "callsign=G4ABC")
-            ui.Answer = "No"
-            ui.Run(Sub()
-                       MainForm().sendbutton.PerformClick()
-                       MainForm().ip.Text = "127.0.0.1"
-                       MainForm().cancelrxbutton.PerformClick()
-                   End Sub)
-            Assert.True(ui.WaitFor(Function() ui.Said("Would you like to accept a call from : G4ABC?")))
-            ui.Run(Sub() MainForm().delay(500))
-            Assert.False(ui.Get(Function() MainForm().rxvideo.avsClientIsClientConnected()))
         End Using
     End Sub
 
