@@ -68,6 +68,11 @@ Public Class UiThread
         Return helper
     End Function
 
+    ''' <summary>Posts the step to the UI thread, for a step after which the thread's loop ends.</summary>
+    Public Sub Post(ByVal steps As Action)
+        host.BeginInvoke(New MethodInvoker(Sub() steps()))
+    End Sub
+
     Public Sub Run(ByVal steps As Action)
         [Get](Function()
                   steps()

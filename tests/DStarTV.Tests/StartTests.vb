@@ -14,7 +14,7 @@ Public Class StartTests
         Dim empty As String = TempFolder()
         IO.Directory.SetCurrentDirectory(empty)
         Using ui As New UiThread()
-            ui.Begin(Sub() MainForm().Show())
+            ui.Post(Sub() MainForm().Show())
             Assert.True(ui.WaitFor(Function() ui.Said("No Com ports!!")))
         End Using
     End Sub
