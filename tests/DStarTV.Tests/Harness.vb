@@ -195,11 +195,11 @@ Public Class TestStation
         farport.Flush()
     End Sub
 
-    ''' <summary>What the other station sends, in pieces as a radio link delivers it.</summary>
+    ''' <summary>What the other station sends, in pieces and at about the pace a radio link delivers it.</summary>
     Public Sub SendSlowly(ByVal data As String)
-        For start As Integer = 0 To data.Length - 1 Step 16
-            Send(data.Substring(start, Math.Min(16, data.Length - start)))
-            Thread.Sleep(5)
+        For start As Integer = 0 To data.Length - 1 Step 8
+            Send(data.Substring(start, Math.Min(8, data.Length - start)))
+            Thread.Sleep(20)
         Next
     End Sub
 
