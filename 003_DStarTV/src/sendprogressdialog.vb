@@ -78,10 +78,11 @@ Public Class sendprogressdialog
 
     ''' <summary>
     ''' The worker's progress and its end are handled here, on the dialog's thread, because Mono's
-    ''' controls hang when the worker thread touches them.
+    ''' controls hang when the worker thread touches them. The monitor keeps the latest data and is
+    ''' set whole: Mono can hang scrolling a text box (AppendText) while a dialog is coming up.
     ''' </summary>
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
-        broadcastdatamonitor.AppendText(e.UserState)
+        broadcastdatamonitor.Text = Strings.Right(broadcastdatamonitor.Text & e.UserState, 300)
         progress.Increment(e.ProgressPercentage)
     End Sub
 
