@@ -749,80 +749,38 @@ Partial Public Class dstartvmainform
         getmycall() 'The reply starts the MYCALL and callsign check
     End Sub
 
-    Public Sub requesttxinhibit() 'Request the TX inhibit state
+    Private Sub writeid1(ByVal ParamArray body() As Byte) 'Write one frame: preamble, preamble, tcvr, controller, the command and its data, postamble
         pa = &HFE 'Get the preamble
         poa = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(1) = pa
         id1k(2) = pa
         id1k(3) = txcvr
         id1k(4) = controller
-        id1k(5) = &H1A 'Settings
-        id1k(6) = &H5 'TX inhibit
-        id1k(7) = &H0
-        id1k(8) = poa
-        SerialPort1.Write(id1k, 1, 8)
+        body.CopyTo(id1k, 5)
+        id1k(5 + body.Length) = poa
+        SerialPort1.Write(id1k, 1, 5 + body.Length)
+    End Sub
+
+    Public Sub requesttxinhibit() 'Request the TX inhibit state
+        writeid1(&H1A, &H5, &H0) 'Settings, TX inhibit
     End Sub
 
     Public Sub requestvfo() 'Request VFO or memory mode
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H1A 'Settings
-        id1k(6) = &H4 'VFO/MEM
-        id1k(7) = &H3
-        id1k(8) = poa
-        SerialPort1.Write(id1k, 1, 8)
+        writeid1(&H1A, &H4, &H3) 'Settings, VFO/MEM
     End Sub
 
     Public Sub requestpowerlevel() 'Request the TX power level
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H14 'Levels
-        id1k(6) = &HA 'TX power
-        id1k(7) = poa
-        SerialPort1.Write(id1k, 1, 7)
+        writeid1(&H14, &HA) 'Levels, TX power
     End Sub
 
     Public Sub requestts() 'Request the tuning step
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H10 'Tuning step
-        id1k(6) = poa
-        SerialPort1.Write(id1k, 1, 6)
+        writeid1(&H10) 'Tuning step
     End Sub
 
     Public Sub setddmode() 'Set the mode to DD
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H6 'Set mode
-        id1k(6) = &HD1 'DD
-        id1k(7) = poa
-        SerialPort1.Write(id1k, 1, 7)
+        writeid1(&H6, &HD1) 'Set mode, DD
     End Sub
 
     Public Sub settxinhibiton() 'Set TX inhibit on
@@ -834,76 +792,36 @@ Partial Public Class dstartvmainform
     End Sub
 
     Private Sub settxinhibit(ByVal state As Byte) 'Set TX inhibit (0 on, 1 off) and read it back so the display follows the radio
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H1A 'Settings
-        id1k(6) = &H5 'TX inhibit
-        id1k(7) = &H0
-        id1k(8) = state
-        id1k(9) = poa
-        SerialPort1.Write(id1k, 1, 9)
+        writeid1(&H1A, &H5, &H0, state) 'Settings, TX inhibit
         delay(5)
         requesttxinhibit()
     End Sub
 
     Public Sub setmycall(ByVal mycall As String) 'Write the callsign as the ID1's MYCALL, nine bytes padded with spaces as the reply reads them back
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H1D 'DV cmd
-        id1k(6) = &H3 'MYCALL
+        Dim body(10) As Byte
+        body(0) = &H1D 'DV cmd
+        body(1) = &H3 'MYCALL
         mycall = Strings.Left(mycall, 9).PadRight(9, " "c)
         For numcalls As Integer = 1 To 9
-            id1k(6 + numcalls) = Asc(Mid(mycall, numcalls, 1))
+            body(1 + numcalls) = Asc(Mid(mycall, numcalls, 1))
         Next
-        id1k(16) = poa
-        SerialPort1.Write(id1k, 1, 16)
+        writeid1(body)
     End Sub
 
     Public Sub setfrequency(ByVal mhz As Double) 'Tune the ID1: five BCD bytes, least significant first, as command 3 reads them
         Dim digits As String = Math.Round(mhz * 1000000).ToString("0000000000")
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H5 'Set frequency
+        Dim body(5) As Byte
+        body(0) = &H5 'Set frequency
         For place As Integer = 0 To 4
-            id1k(6 + place) = Convert.ToByte(Mid(digits, 9 - 2 * place, 2), 16)
+            body(1 + place) = Convert.ToByte(Mid(digits, 9 - 2 * place, 2), 16)
         Next
-        id1k(11) = poa
-        SerialPort1.Write(id1k, 1, 11)
+        writeid1(body)
         delay(5)
         requestfrequency() 'So the display follows the radio
     End Sub
 
     Public Sub setts(ByVal stepcode As Byte) 'Set the tuning step (the codes of the command-16 reply)
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
-        controller = &H7F 'Get the address of the controller ("PC")
-        txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
-        id1k(3) = txcvr
-        id1k(4) = controller
-        id1k(5) = &H10 'Tuning step
-        id1k(6) = stepcode
-        id1k(7) = poa
-        SerialPort1.Write(id1k, 1, 7)
+        writeid1(&H10, stepcode) 'Tuning step
     End Sub
 
     Private Sub tune_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tune.Click 'Tune to the MHz typed in
