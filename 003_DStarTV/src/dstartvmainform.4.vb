@@ -283,7 +283,8 @@ Partial Public Class dstartvmainform
         Dim originalbmp As Bitmap = Nothing
         Dim bmpresize As Bitmap
         inputdialog = New OpenFileDialog
-        inputdialog.Filter = "Image Files(*.BMP;*.JPG;*.GIF;*.TIF)|*.BMP;*.JPG;*.GIF;*.TIF"
+        ' Mono matches the patterns case by case, so the lower-case ones are listed too.
+        inputdialog.Filter = "Image Files(*.BMP;*.JPG;*.GIF;*.TIF)|*.BMP;*.JPG;*.GIF;*.TIF;*.bmp;*.jpg;*.gif;*.tif"
         inputdialog.Title = "Browse for Image"
         inputdialog.DereferenceLinks = True
         inputdialog.ShowDialog()

@@ -80,6 +80,27 @@ Public Class UiThread
               End Function)
     End Sub
 
+    ''' <summary>
+    ''' Runs the user's action on the UI thread and, once the dialog it opens (a window whose type
+    ''' has that name) shows, the user's steps in it.
+    ''' </summary>
+    Public Sub RunWithDialog(ByVal dialog As String, ByVal steps As Action(Of Form), ByVal action As Action)
+        Run(Sub()
+                Dim user As New System.Windows.Forms.Timer With {.Interval = 200}
+                AddHandler user.Tick, Sub()
+                                          For Each shown As Form In Application.OpenForms
+                                              If shown.GetType().Name = dialog AndAlso shown.Visible Then
+                                                  user.Stop()
+                                                  steps(shown)
+                                                  Exit For
+                                              End If
+                                          Next
+                                      End Sub
+                user.Start()
+                action()
+            End Sub)
+    End Sub
+
     ''' <summary>Waits, with the UI thread free to work, until the condition holds there.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 15000) As Boolean
         Dim waituntil As Date = DateTime.Now.AddMilliseconds(ms)

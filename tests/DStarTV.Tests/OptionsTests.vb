@@ -2,17 +2,7 @@ Public Class OptionsTests
 
     ''' <summary>Opens Options from the menu and, once it shows, runs the user's steps in it.</summary>
     Private Shared Sub InOptions(ByVal ui As UiThread, ByVal steps As Action)
-        ui.Run(Sub()
-                   Dim user As New Timer With {.Interval = 200}
-                   AddHandler user.Tick, Sub()
-                                             If OptionsForm().Visible Then
-                                                 user.Stop()
-                                                 steps()
-                                             End If
-                                         End Sub
-                   user.Start()
-                   MainForm().OptionsToolStripMenuItem.PerformClick()
-               End Sub)
+        ui.RunWithDialog("options", Sub(dialog) steps(), Sub() MainForm().OptionsToolStripMenuItem.PerformClick())
     End Sub
 
     <Fact>

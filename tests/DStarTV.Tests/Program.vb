@@ -62,6 +62,27 @@ Public Module Program
         Return header & Len(base64) & "\" & base64 & "*eof*"
     End Function
 
+    ''' <summary>In Mono's file dialog: the names it lists.</summary>
+    Public Function Listed(ByVal dialog As Form) As String
+        For Each view As Control In dialog.Controls
+            If TypeOf view Is ListView Then Return String.Join("|", CType(view, ListView).Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>In Mono's file dialog: a name typed into its name box, then its button.</summary>
+    Public Sub Choose(ByVal dialog As Form, ByVal name As String, ByVal button As String)
+        For Each box As Control In dialog.Controls
+            If box.GetType() Is GetType(ComboBox) AndAlso box.Text = "" Then box.Text = name
+        Next
+        For Each pressed As Control In dialog.Controls
+            If TypeOf pressed Is Button AndAlso pressed.Text = button Then
+                CType(pressed, Button).PerformClick()
+                Exit For
+            End If
+        Next
+    End Sub
+
     Public Function TempFolder() As String
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "dstartv-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
