@@ -16,6 +16,12 @@ python3 "$top/stubs/station.py" "${dirs[@]}" &
 station=$!
 trap 'kill $station 2>/dev/null' EXIT
 while [ ! -e "${dirs[-1]}/COM1" ]; do sleep 0.1; done
+running() { # is DStarTV still running in a station folder (Reset defaults restarts it as a new process)?
+    for p in $(pgrep -f "$exe"); do
+        for d in "${dirs[@]}"; do [ "$(readlink "/proc/$p/cwd")" = "$d" ] && return 0; done
+    done
+    return 1
+}
 run() { # folder, home, video address
     (cd "$1" && HOME="$2" DSTARTV_VIDEO_ADDRESS="$3" MONO_IOMAP=all LD_PRELOAD="$top/stubs/ptyshim.so" mono "$exe")
 }
@@ -27,3 +33,4 @@ else
     run "${dirs[1]}" "${dirs[1]}" 127.0.0.2
     wait $first
 fi
+while running; do sleep 1; done

@@ -773,6 +773,9 @@ Partial Public Class dstartvmainform
             ' settings.
             Me.Dispose()
             Application.Restart()
+            ' Mono's Restart ends only the Options dialog's loop, and this instance would go on
+            ' unseen with the port open again, so it ends here.
+            End
         End If
     End Sub
     Private Sub DStarTVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DStarTVToolStripMenuItem.Click
