@@ -261,23 +261,18 @@ namespace DStarTVStubs
             try
             {
                 reply = AVSIconfServerStandIn.ReadLine(client.GetStream());
-                if (reply == "ACCEPT")
-                {
-                    accepted = true;
-                    events.Raise<AVSIconfClientLib.IAVSIconfClientEvents>(sink => sink.OnConnectionRequestResponse(true));
-                    events.Raise<AVSIconfClientLib.IAVSIconfClientEvents>(sink => sink.OnClientConnect(ip));
-                    while (client.GetStream().ReadByte() >= 0) { }
-                }
-                else
-                {
-                    events.Raise<AVSIconfClientLib.IAVSIconfClientEvents>(sink => sink.OnConnectionRequestResponse(false));
-                }
+                bool yes = reply == "ACCEPT";
+                accepted = yes;
+                events.Raise<AVSIconfClientLib.IAVSIconfClientEvents>(sink => sink.OnConnectionRequestResponse(yes));
+                if (yes) events.Raise<AVSIconfClientLib.IAVSIconfClientEvents>(sink => sink.OnClientConnect(ip));
+                while (client.GetStream().ReadByte() >= 0) { }
             }
             catch (IOException) { }
             catch (ObjectDisposedException) { }
             catch (InvalidOperationException) { }
-            // A hang-up by the other end is reported; avsClientDisconnect clears call first.
-            if (reply == "ACCEPT" && ReferenceEquals(call, client))
+            // A hang-up by the other end, after it accepted or rejected the call, is reported;
+            // avsClientDisconnect clears call first.
+            if (reply != null && ReferenceEquals(call, client))
             {
                 call = null;
                 accepted = false;

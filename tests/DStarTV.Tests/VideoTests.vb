@@ -1,7 +1,7 @@
 Public Class VideoTests
 
     ''' <summary>ID-1 video with the radio control off, a camera and size chosen in Options.</summary>
-    Private Shared Sub StartVideo(ByVal ui As UiThread, ByVal autoconnect As Boolean, ByVal settings As String)
+    Friend Shared Sub StartVideo(ByVal ui As UiThread, ByVal autoconnect As Boolean, ByVal settings As String)
         Start(ui, settings)
         ui.Run(Sub()
                    dstartvmainform.id1control = False
