@@ -10,10 +10,10 @@ top=$(cd "$(dirname "$0")" && pwd)
 dotnet build "$top/tests/DStarTV.Tests/DStarTV.Tests.vbproj" -c Release || exit 1
 home=$(mktemp -d)
 trap 'rm -rf "$home"' EXIT
-for class in StartTests SerialLineTests BroadcastTests TargetedTests Id1Tests VideoTests OptionsTests; do
+for class in StartTests SerialLineTests BroadcastTests FileTests TimerTests TargetedTests Id1Tests VideoTests RejectTests OptionsTests ResetTests; do
     for try in 1 2 3; do
         HOME="$home" DOTNET_CLI_HOME="${DOTNET_CLI_HOME:-$HOME}" NUGET_PACKAGES="${NUGET_PACKAGES:-$HOME/.nuget/packages}" \
-            MONO_IOMAP=all LD_PRELOAD="$top/stubs/ptyshim.so" timeout 240 \
+            MONO_IOMAP=all LD_PRELOAD="$top/stubs/ptyshim.so" timeout 300 \
             xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test "$top/tests/DStarTV.Tests/DStarTV.Tests.vbproj" -c Release --no-build \
             --filter "FullyQualifiedName~DStarTV.Tests.$class." && continue 2
         pkill -f testhost.net48 ; pkill -f "$top/stubs/station.py"

@@ -42,4 +42,15 @@ Public Class SerialLineTests
             Assert.Contains(".G4DEF- D*TV on", station.WaitHeard("D*TV on"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RepeaterFromTheMenuAndBroadcastFromTheToolBarShowInTheStatusStrip()
+        Using station As New TestStation(False), ui As New UiThread()
+            Start(ui)
+            ui.Run(Sub() MainForm().RepeaterToolStripMenuItem.PerformClick())
+            Assert.Equal("REPEATER True False", ui.Get(Function() MainForm().modestrip.Text & " " & MainForm().RepeaterToolStripMenuItem.Checked & " " & MainForm().BroadcastToolStripMenuItem.Checked))
+            ui.Run(Sub() MainForm().broadcastbutton.PerformClick())
+            Assert.Equal("BROADCAST False True", ui.Get(Function() MainForm().modestrip.Text & " " & MainForm().RepeaterToolStripMenuItem.Checked & " " & MainForm().BroadcastToolStripMenuItem.Checked))
+        End Using
+    End Sub
 End Class

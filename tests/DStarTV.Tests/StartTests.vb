@@ -35,4 +35,17 @@ Public Class StartTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersion()
+        Using station As New TestStation(False), ui As New UiThread()
+            Start(ui)
+            Dim shown As String = ""
+            ui.RunWithDialog("about", Sub(dialog)
+                                          shown = CType(dialog, about).version.Text
+                                          CType(dialog, about).OK_Button.PerformClick()
+                                      End Sub, Sub() MainForm().AboutToolStripMenuItem.PerformClick())
+            Assert.Equal(GetType(about).Assembly.GetName().Version.ToString(), shown)
+        End Using
+    End Sub
 End Class
