@@ -137,8 +137,9 @@ Public Class UiThread
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If worker.IsAlive Then
+            ' Not Invoke: the program may have ended the thread's loop itself (Application.Exit).
             Try
-                host.Invoke(New MethodInvoker(
+                host.BeginInvoke(New MethodInvoker(
                     Sub()
                         For Each form As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
                             form.Dispose()

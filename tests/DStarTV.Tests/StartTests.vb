@@ -15,7 +15,12 @@ Public Class StartTests
         IO.Directory.SetCurrentDirectory(empty)
         Using ui As New UiThread()
             ui.Post(Sub() MainForm().Show())
-            Assert.True(ui.WaitFor(Function() ui.Said("No Com ports!!")))
+            ' The program ends the UI thread's loop after the message, so the test only watches it.
+            Dim waituntil As Date = DateTime.Now.AddSeconds(15)
+            Do Until ui.Said("No Com ports!!") Or DateTime.Now > waituntil
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.True(ui.Said("No Com ports!!"))
         End Using
     End Sub
 
