@@ -1,9 +1,17 @@
 ''' <summary>
-''' Shows the licence text shipped beside the program (Licence.txt), read-only.
+''' Shows the licence text shipped beside the program (Licence.txt), read-only, in the help dialog.
 ''' </summary>
 Public Class Licence
+    Inherits webdialog
 
-    Private Sub Licence_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        textbox.Text = My.Computer.FileSystem.ReadAllText(IO.Path.Combine(Application.StartupPath, "Licence.txt")).Replace(vbLf, vbCrLf)
+    Public Sub New()
+        Text = "Licence"
+        OK_Button.Text = "OK"
     End Sub
+
+    Protected Overrides ReadOnly Property shownfile As String
+        Get
+            Return "Licence.txt"
+        End Get
+    End Property
 End Class
