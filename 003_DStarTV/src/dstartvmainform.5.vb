@@ -822,6 +822,8 @@ Partial Public Class dstartvmainform
 
     Public Sub setts(ByVal stepcode As Byte) 'Set the tuning step (the codes of the command-16 reply)
         writeid1(&H10, stepcode) 'Tuning step
+        delay(5)
+        requestts() 'So the display follows the radio
     End Sub
 
     Private Sub tune_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tune.Click 'Tune to the MHz typed in

@@ -41,11 +41,7 @@ Public Class Id1Tests
             Assert.True(ui.WaitFor(Function() MainForm().id1freqdisplay.Text = "1250.50000"))
             ui.Run(Sub() MainForm().tuneupbutton.PerformClick())
             Assert.True(ui.WaitFor(Function() MainForm().id1freqdisplay.Text = "1250.51250"))
-            ui.Run(Sub()
-                       MainForm().stepcombo.SelectedIndex = 7
-                       MainForm().delay(100)
-                       MainForm().requestts()
-                   End Sub)
+            ui.Run(Sub() MainForm().stepcombo.SelectedIndex = 7)
             Assert.True(ui.WaitFor(Function() MainForm().tssetting.Text = "100kHz"))
             ui.Run(Sub() MainForm().tunedownbutton.PerformClick())
             Assert.True(ui.WaitFor(Function() MainForm().id1freqdisplay.Text = "1250.41250"))
