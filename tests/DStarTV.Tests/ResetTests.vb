@@ -52,17 +52,17 @@ Public Class ResetTests
                 Click(Window("Warning"), 58, 79)
                 Assert.True(program.WaitForExit(20000), "the first instance goes on running")
                 waituntil = DateTime.Now.AddSeconds(20)
-                Do Until restarted <> "" Or DateTime.Now > waituntil
-                    restarted = Run("pgrep", "-f """ & exe & """")
+                Do Until restarted <> "" Or DateTime.Now > waituntil 'The program that runs in this station's folder, not a user's
+                    For Each id As String In Run("pgrep", "-f """ & exe & """").Split(ControlChars.Lf)
+                        If id <> "" AndAlso Run("readlink", "/proc/" & id & "/cwd") = station.Folder Then restarted = id
+                    Next
                     Thread.Sleep(200)
                 Loop
                 Assert.NotEqual("", restarted)
                 Assert.False(Directory.Exists(settings))
             Finally
                 If Not program.HasExited Then program.Kill()
-                For Each id As String In restarted.Split(ControlChars.Lf)
-                    If id <> "" Then Process.GetProcessById(CInt(id)).Kill()
-                Next
+                If restarted <> "" Then Process.GetProcessById(CInt(restarted)).Kill()
             End Try
         End Using
     End Sub
