@@ -420,6 +420,8 @@ namespace AVSIconfClientLib {
     /// <summary>
     ///Outgoing interface IAVSIconfClientEvents
     /// </summary>
+    [System.Runtime.InteropServices.ComEventInterfaceAttribute(typeof(IAVSIconfClientEvents), typeof(IAVSIconfClientEvents_EventProvider))]
+    [System.Runtime.InteropServices.ComVisibleAttribute(false)]
     public interface IAVSIconfClientEvents_Event {
         
         event IAVSIconfClientEvents_OnActivateEventHandler OnActivate;

@@ -21,6 +21,32 @@ Public Class VideoTests
     End Sub
 
     <Fact>
+    Public Sub ControlEventsReachHandlersAddedThroughTheEventInterfaces()
+        ' As the runtime joins a handler to a control's events: through the provider that the
+        ' event interface names, made on the control object.
+        Dim provider As Func(Of Type, Object, Object) = Function(events, control) Activator.CreateInstance(CType(events.GetCustomAttributes(GetType(Runtime.InteropServices.ComEventInterfaceAttribute), False).Single(), Runtime.InteropServices.ComEventInterfaceAttribute).EventProvider, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic, Nothing, {control}, Nothing)
+        Dim server As DalteDor.IAVSIconfServer = CreateObject("DalteDor.AVSIconfServer")
+        Dim client As AVSIconfClientLib.IAVSIconfClient = CreateObject("AVSIconfClientLib.AVSIconfClient")
+        Dim serverevents As DalteDor.IAVSIconfServerEvents_Event = provider(GetType(DalteDor.IAVSIconfServerEvents_Event), server)
+        Dim clientevents As AVSIconfClientLib.IAVSIconfClientEvents_Event = provider(GetType(AVSIconfClientLib.IAVSIconfClientEvents_Event), client)
+        Dim connectedto As String = Nothing
+        AddHandler serverevents.OnAuthorizationRequestReceived, Sub(ip, port, data, callback, handle, callbackport, callbackaudioport) server.avsAcceptRequest(handle, "")
+        AddHandler clientevents.OnClientConnect, Sub(address) connectedto = address
+        server.avsStartCamPreview(0, True, 9987)
+        Try
+            client.avsClientCall("127.0.0.1", 9987, 9988, "G4ABC", 0, 0, "0", "n", "0", "0")
+            Dim waituntil As Date = DateTime.Now.AddSeconds(10)
+            Do While connectedto Is Nothing And DateTime.Now < waituntil
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.Equal("127.0.0.1", connectedto)
+        Finally
+            client.avsClientDisconnect()
+            server.avsStopCamPreview()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StreamWithoutADeviceOrABadAddressSaysSo()
         Using station As New TestStation(False), ui As New UiThread()
             Start(ui)
