@@ -113,7 +113,9 @@ Public Class UiThread
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each box As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-            If box.GetType().Name <> "MessageBoxForm" Then Continue For
+            ' Mono lists every thread's forms: a box shown on another test's thread, whose loop may
+            ' still run, is that thread's to answer.
+            If box.GetType().Name <> "MessageBoxForm" OrElse box.InvokeRequired Then Continue For
             Dim said As String = ""
             For Each field As Reflection.FieldInfo In box.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                 If field.FieldType Is GetType(String) AndAlso field.GetValue(box) IsNot Nothing Then said &= field.GetValue(box) & "|"
