@@ -17,8 +17,8 @@ Partial Public Class dstartvmainform
         If connected = False Then
             connected = True
             Try
-                ' The port is closed first so that Open starts from a closed port. Errors from
-                ' both calls are ignored.
+                ' The port is closed first so that Open starts from a closed port. An error from
+                ' Close is ignored.
                 SerialPort1.Close()
             Catch ex As Exception
 
@@ -27,7 +27,10 @@ Partial Public Class dstartvmainform
             Try
                 SerialPort1.Open()
             Catch ex As Exception
-
+                ' A port that will not open (missing or held elsewhere) leaves the program
+                ' disconnected.
+                disconnect()
+                Exit Sub
             End Try
             ConnectToolStripMenuItem.Checked = True
             If beacon Then
@@ -594,6 +597,8 @@ Partial Public Class dstartvmainform
                 Catch ex As Exception
                     rxcallsign = "Sequence error"
                 End Try
+                dateTimeInfo = DateTime.Now
+                rxcallsignbox.Text = rxcallsign + " " + CStr(dateTimeInfo)
 
             Catch ex As Exception
                 rxcallsignbox.Text = "Too many crc errors"
@@ -601,8 +606,6 @@ Partial Public Class dstartvmainform
             protocolcheckstring = ""
             validdata = 0
             strcount = 0
-            dateTimeInfo = DateTime.Now
-            rxcallsignbox.Text = rxcallsign + " " + CStr(dateTimeInfo)
             rxheader = ""
             rxdata = ""
             rximagebytes = Nothing

@@ -72,6 +72,7 @@ Partial Public Class dstartvmainform
             Close()
             Dispose()
             Application.Exit()
+            Exit Sub
         End If
 
 
@@ -437,6 +438,7 @@ Partial Public Class dstartvmainform
         ' element than the stream length.
         imagesize = scan.Length                     ' Read the size of the image from the length of the stream
         Dim brh As Integer = scan.Read(bArr, 0, imagesize)        ' writes the image to a byte array The memory stream already contains the image
+        scan.Seek(0, SeekOrigin.Begin)                    ' the read left the stream at its end, where no image can be read
         realimage = Bitmap.FromStream(scan)
 
         ' imagestore and imagesize are Shared so the send dialog and other code can read the
@@ -461,14 +463,15 @@ Partial Public Class dstartvmainform
 
         Dim success As Boolean = False
 
-        ' Retries Open until it stops throwing. There is no count or delay, so this method does
-        ' not return until the port reopens.
-        While success = False
+        ' The port is reopened only if it was connected before the send. A port that will not
+        ' open (unplugged or held elsewhere) leaves the program disconnected.
+        While success = False And alreadyconnected
             Try
                 SerialPort1.Open()
                 success = True
             Catch ex As Exception
-
+                alreadyconnected = False
+                disconnect()
             End Try
         End While
 
@@ -479,7 +482,7 @@ Partial Public Class dstartvmainform
         End If
         realimage = Nothing
         success = False
-        sendbutton.Enabled = True
+        sendbutton.Enabled = connected
         ' The beacon is restarted only if it is switched on. enablebeacon also requires a
         ' connection.
         If beacon = True Then
@@ -573,9 +576,12 @@ Partial Public Class dstartvmainform
     End Sub
 
     Private Sub SerialPort1_DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
-        ' DataReceived is raised on a secondary thread, not the UI thread. This turns off the
-        ' check that would otherwise throw when controls are touched from it.
-        Control.CheckForIllegalCrossThreadCalls = False
+        ' DataReceived is raised on a secondary thread, not the UI thread, so the handling, which
+        ' updates the controls, is passed to the UI thread.
+        If InvokeRequired Then
+            BeginInvoke(New SerialDataReceivedEventHandler(AddressOf SerialPort1_DataReceived), sender, e)
+            Exit Sub
+        End If
         If ID1 = False Then
             Receivefromcomm()
         Else
@@ -715,9 +721,13 @@ Partial Public Class dstartvmainform
 
     'This function converts the incoming array (image bytes) into an image & stream
     Public Function NewBitmapimage(ByVal imagestring As Array) As Bitmap
-        ' imagestring must hold the raw bytes of an encoded image such as the received JPEG.
+        ' imagestring must hold the raw bytes of an encoded image such as the received JPEG. A
+        ' bitmap read from a stream needs that stream open for as long as it is used, so a copy
+        ' is returned.
         Dim stream As New IO.MemoryStream(imagestring)
-        NewBitmapimage = New Bitmap(stream)
+        Using streamimage As New Bitmap(stream)
+            NewBitmapimage = New Bitmap(streamimage)
+        End Using
         stream.Close()
         stream = Nothing
     End Function

@@ -48,6 +48,8 @@ Partial Public Class dstartvmainform
         ReDim buffer(memstream.Length)
         imagesize = memstream.Length
         length = memstream.Read(buffer, 0, imagesize)
+        ' The read left the stream at its end, where no image can be read.
+        memstream.Seek(0, SeekOrigin.Begin)
         realimage = Bitmap.FromStream(memstream)
         '*******get the fully compressed imaage to send*****
         imagestore = buffer
@@ -69,14 +71,15 @@ Partial Public Class dstartvmainform
         ' from a stream needs that stream open for as long as the image is used.
         memstream.Dispose()
         done = False
-        ' Retries with no delay and no limit until the port opens, so the form stays blocked while
-        ' the port is held elsewhere.
-        Do Until done = True
+        ' The port is reopened only if it was connected before the send. A port that will not
+        ' open (unplugged or held elsewhere) leaves the program disconnected.
+        Do Until done = True Or alreadyconnected = False
             Try
                 SerialPort1.Open()
                 done = True
             Catch ex As Exception
-
+                alreadyconnected = False
+                disconnect()
             End Try
         Loop
         ' The camera was closed for the capture, so it is restarted only after the dialog returns.
@@ -85,7 +88,7 @@ Partial Public Class dstartvmainform
         End If
         realimage = Nothing
         done = False
-        sendbutton.Enabled = True
+        sendbutton.Enabled = connected
         If beacon = True Then
             enablebeacon()
         End If
@@ -296,6 +299,8 @@ Partial Public Class dstartvmainform
                 ' Stretched to 240×240 whatever the aspect ratio, to match the fixed overlay
                 ' coordinates.
                 bmpresize = New Bitmap(originalbmp, 240, 240)
+                ' The file stays locked while its bitmap is undisposed.
+                originalbmp.Dispose()
                 tximage.Image = bmpresize
                 tximageloaded = True
                 imageloaded = True
@@ -314,18 +319,19 @@ Partial Public Class dstartvmainform
     Private Sub saveimage()
         '****save image from Rx window*****
         If receivebox.Image IsNot Nothing Then
-            ' The save uses a copy, not the displayed image. Save errors are ignored.
+            ' The save uses a copy, not the displayed image. A cancelled dialog saves nothing.
             Dim originalbmp As Bitmap = New Bitmap(receivebox.Image)
             Dim fileName As String = ""
             If originalbmp IsNot Nothing Then
                 SaveFileDialog1.Filter = "Jpg files (*.jpg)|*.jpg"
-                SaveFileDialog1.ShowDialog()
-                fileName = SaveFileDialog1.FileName
+                If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
+                    fileName = SaveFileDialog1.FileName
+                End If
                 If fileName <> "" Then
                     Try
                         originalbmp.Save(fileName, ImageFormat.Jpeg)
                     Catch ex As Exception
-
+                        MsgBox("Error saving image", MsgBoxStyle.Exclamation, "Error")
                     End Try
                 End If
             End If
@@ -492,9 +498,10 @@ Partial Public Class dstartvmainform
         hiddenpanel.Visible = True
         newrxcallsign = ""
 
-        ' oldbaud must be captured before baudrate is overwritten; disableid1 restores from it.
-        ' ID-1 mode always runs at 19200 baud with no handshaking.
-        oldbaud = baudrate
+        ' oldbaud must be captured before baudrate is overwritten, and only when entering ID-1
+        ' mode; disableid1 restores from it. ID-1 mode always runs at 19200 baud with no
+        ' handshaking.
+        If Not ID1VideoToolStripMenuItem.Checked Then oldbaud = baudrate
         baudrate = 19200
         handshaking = "none"
         SerialPort1.Handshake = Handshake.None

@@ -338,13 +338,13 @@ Partial Public Class dstartvmainform
                             ' Frequency bytes are read as hex digit pairs. The fraction comes from
                             ' buffer(8), buffer(7) and buffer(6), and the whole megahertz from
                             ' buffer(10) and buffer(9). Hex drops leading zeros, so a single-digit
-                            ' buffer(8) gets its "0" back here. The string is compared to 9 as a
-                            ' number; a letter digit makes that throw, and the Try above leaves
-                            ' the display unchanged.
+                            ' buffer(8) gets its "0" back here, and buffer(7) is padded to its two
+                            ' digits. The string is compared to 9 as a number; a letter digit
+                            ' makes that throw, and the Try above leaves the display unchanged.
                             If Hex(buffer(8)) > 9 Then 'Unfortunately the ID1 divides the frequencies between registers if it's 10 or more. This makes the leading digits to contain an 0 (i.e. 40 to 039 yikes)
-                                complete = Hex(buffer(8)) & Hex(buffer(7)) & Hex(buffer(6)) 'If the leading digits do not contain 0 then simply read the data
+                                complete = Hex(buffer(8)) & Hex(buffer(7)).PadLeft(2, "0"c) & Hex(buffer(6)) 'If the leading digits do not contain 0 then simply read the data
                             Else
-                                complete = "0" & Hex(buffer(8)) & Hex(buffer(7)) & Hex(buffer(6)) 'If the first byte contains 0 in the leading digits then add it to correct the data
+                                complete = "0" & Hex(buffer(8)) & Hex(buffer(7)).PadLeft(2, "0"c) & Hex(buffer(6)) 'If the first byte contains 0 in the leading digits then add it to correct the data
                             End If
                             ' Worked example: buffer(6)=&H00, buffer(7)=&H50 and buffer(8)=&H12
                             ' give "12500". This trim makes it "1250", and the next line makes it

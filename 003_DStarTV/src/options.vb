@@ -418,8 +418,9 @@ Public Class options
         End If
         sourceimage.Save(ms, myImageCodecInfo, myEncoderParameters)
 
-
-        qualityimage.Image = System.Drawing.Image.FromStream(ms) 'load the variable image into picture box
+        ' The preview it replaces is let go. NewBitmapimage returns a copy that does not need ms.
+        If qualityimage.Image IsNot Nothing Then qualityimage.Image.Dispose()
+        qualityimage.Image = NewBitmapimage(ms.ToArray()) 'load the variable image into picture box
 
         ms.Dispose() 'dispose of memory 
 
@@ -459,11 +460,15 @@ Public Class options
     End Sub
 
     ''' <summary>
-    ''' Builds a Bitmap from an encoded image held in a byte array.
+    ''' Builds a Bitmap from an encoded image held in a byte array. A bitmap read from a stream
+    ''' needs that stream open for as long as it is used, so a copy is returned.
     ''' </summary>
     Public Function NewBitmapimage(ByVal imagestring As System.Array) As System.Drawing.Bitmap
         Dim ms As New MemoryStream(imagestring)
-        Dim bm As New System.Drawing.Bitmap(ms)
+        Dim bm As System.Drawing.Bitmap
+        Using streamimage As New System.Drawing.Bitmap(ms)
+            bm = New System.Drawing.Bitmap(streamimage)
+        End Using
         ms.Close()
         ms = Nothing
         Return bm

@@ -51,7 +51,8 @@ Public Class sendprogressdialog
             charlen = Mid(sendlines, counter, 1)
             Try
                 senddata(charlen)
-                BackgroundWorker1.ReportProgress(1, charlen)
+                ' senddata has shown the character in the monitor already.
+                BackgroundWorker1.ReportProgress(1)
                 If quit = True Then 'if we've pressed the cancel button...
                     counter = finishdata
                     sendport.Write("*abort*")
@@ -101,9 +102,7 @@ Public Class sendprogressdialog
         quit = True
         senddata("***********")
         sendport.Close()
-
-        Me.Close()
-        Me.Dispose()
+        ' The dialog closes in RunWorkerCompleted, once the worker has stopped sending.
 
     End Sub
 

@@ -22,6 +22,21 @@ Public Class BroadcastTests
     End Sub
 
     <Fact>
+    Public Sub SendWithTheRadioUnpluggedEndsDisconnected()
+        Using station As New TestStation(), ui As New UiThread()
+            Start(ui, "packetdelay=0;quality=10")
+            ui.Run(Sub()
+                       MainForm().connect()
+                       MainForm().WebcamToolStripMenuItem.PerformClick()
+                   End Sub)
+            IO.File.Delete(IO.Path.Combine(station.Folder, "COM1"))
+            Dim sending As Threading.Thread = ui.Begin(Sub() MainForm().sendbutton.PerformClick())
+            Assert.True(sending.Join(30000))
+            Assert.Equal("Disconnected False", ui.Get(Function() MainForm().isconnected.Text & " " & MainForm().sendbutton.Enabled))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReceivedPictureIsShownWithTheSenderAndAutosaved()
         Dim folder As String = TempFolder()
         Using station As New TestStation(), ui As New UiThread()

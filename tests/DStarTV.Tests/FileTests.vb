@@ -54,6 +54,13 @@ Public Class FileTests
                 Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, saved.RawFormat.Guid)
                 Assert.Equal(New Size(48, 48), saved.Size)
             End Using
+            ' A later save that the user cancels leaves the saved picture as it was.
+            station.SendSlowly(BroadcastFrame("G4XYZ", Convert.ToBase64String(Jpeg(Color.Blue))))
+            Assert.True(ui.WaitFor(Function() CType(MainForm().receivebox.Image, Bitmap).GetPixel(24, 24).B > 200))
+            ui.RunWithDialog("DialogForm", Sub(dialog) Choose(dialog, "", "Cancel"), Sub() MainForm().SaveToolStripMenuItem.PerformClick())
+            Using saved As New Bitmap(Path.Combine(station.Folder, "saved.jpg"))
+                Assert.True(saved.GetPixel(24, 24).R > 200)
+            End Using
         End Using
     End Sub
 End Class

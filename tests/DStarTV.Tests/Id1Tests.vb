@@ -18,6 +18,17 @@ Public Class Id1Tests
     End Sub
 
     <Fact>
+    Public Sub LeavingId1ChosenTwiceGoesBackToTheUsersBaudRate()
+        Using station As New TestStation(False), ui As New UiThread()
+            StartId1(ui, "No")
+            ui.Run(Sub() MainForm().id1button.PerformClick())
+            Assert.Equal("19200", ui.Get(Function() MainForm().baudlabel.Text))
+            ui.Run(Sub() MainForm().BroadcastToolStripMenuItem.PerformClick())
+            Assert.Equal("9600", ui.Get(Function() MainForm().baudlabel.Text))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub YesSetsTheRadiosMycallSoTheNextReadMatches()
         Using station As New TestStation(False), ui As New UiThread()
             StartId1(ui, "Yes")

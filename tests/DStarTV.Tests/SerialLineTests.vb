@@ -10,6 +10,10 @@ Public Class SerialLineTests
             ui.Run(Sub() MainForm().disconnectbutton.PerformClick())
             Assert.Equal("Disconnected False", ui.Get(Function() MainForm().isconnected.Text & " " & MainForm().SerialPort1.IsOpen))
             Assert.Equal(Color.Red, ui.Get(Function() MainForm().isconnected.BackColor))
+            ' With the radio unplugged the port does not open, and the program stays disconnected.
+            IO.File.Delete(IO.Path.Combine(station.Folder, "COM1"))
+            ui.Run(Sub() MainForm().ConnectToolStripMenuItem.PerformClick())
+            Assert.Equal("Disconnected False", ui.Get(Function() MainForm().isconnected.Text & " " & MainForm().SerialPort1.IsOpen))
         End Using
     End Sub
 

@@ -58,11 +58,20 @@ Public Class TargetedTests
         Using station As New TestStation(), ui As New UiThread()
             StartTargeted(ui, "retrydelay=300;retries=2")
             ui.Run(Sub() MainForm().connectto.Text = "RECV")
-            ui.Run(Sub() MainForm().sendbutton.PerformClick())
+            ' The radio is unplugged while the transfer waits for its first reply: the port, open
+            ' already, still sends, but the program cannot open it again afterwards.
+            Dim unplug As New Threading.Thread(Sub()
+                                                   station.WaitHeard("*RECV.SEND-")
+                                                   IO.File.Delete(IO.Path.Combine(station.Folder, "COM1"))
+                                               End Sub)
+            unplug.Start()
+            Dim sending As Threading.Thread = ui.Begin(Sub() MainForm().sendbutton.PerformClick())
             Assert.True(ui.WaitFor(Function() ui.Said("No reply from RECV after 2 retries.")), String.Join("/", ui.Messages) & "#" & station.WaitHeard("", 0))
             Dim heard As String = station.WaitHeard("*quit*SEND")
             Assert.Equal(3, Regex.Matches(heard, "\*RECV\.SEND-").Count)
             Assert.EndsWith("*quit*SEND", heard)
+            Assert.True(sending.Join(30000))
+            Assert.Equal("Disconnected False", ui.Get(Function() MainForm().isconnected.Text & " " & MainForm().sendbutton.Enabled))
         End Using
     End Sub
 
