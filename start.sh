@@ -6,8 +6,8 @@
 #                             (streaming video on 127.0.0.1 and 127.0.0.2)
 set -e
 top=$(cd "$(dirname "$0")" && pwd)
-exe="$top/003_DStarTV/src/bin/Release/net48/DStarTV.exe"
-[ -f "$exe" ] || exe="$top/003_DStarTV/src/bin/Debug/net48/DStarTV.exe"
+exe="$top/DStarTV/bin/Release/net48/DStarTV.exe"
+[ -f "$exe" ] || exe="$top/DStarTV/bin/Debug/net48/DStarTV.exe"
 [ -f "$top/stubs/ptyshim.so" ] || gcc -shared -fPIC -o "$top/stubs/ptyshim.so" "$top/stubs/ptyshim.c" -ldl
 [ $# -ge 1 ] || { echo "usage: $0 DIR [DIR_B]" >&2; exit 2; }
 dirs=()

@@ -35,7 +35,7 @@ Public Class ResetTests
     <Fact>
     Public Sub ResetDefaultsDeletesTheSettingsAndStartsTheProgramAgain()
         Dim settings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "registry", "CurrentUser", "software", "vb and vba program settings", "dstartv")
-        Dim exe As String = Path.Combine(TestStation.RepositoryRoot(), "003_DStarTV", "src", "bin", "Release", "net48", "DStarTV.exe")
+        Dim exe As String = Path.Combine(TestStation.RepositoryRoot(), "DStarTV", "bin", "Release", "net48", "DStarTV.exe")
         Using station As New TestStation(False)
             SaveSetting("DStarTV", "mainsettings", "callsign", "G4RST")
             Dim waituntil As Date = DateTime.Now.AddSeconds(15)
