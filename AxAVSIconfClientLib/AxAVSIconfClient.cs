@@ -13,7 +13,7 @@ namespace AxAVSIconfClientLib
 	public class AxAVSIconfClient : Control, ISupportInitialize
 	{
 		private AVSIconfClientLib.IAVSIconfClient ocx;
-		private AxDRAMEVANIconfClientEventMulticaster eventMulticaster;
+		private AxAVSIconfClientEventMulticaster eventMulticaster;
 		private IConnectionPoint connectionPoint;
 		private int cookie;
 
@@ -45,7 +45,7 @@ namespace AxAVSIconfClientLib
 				ocx = (AVSIconfClientLib.IAVSIconfClient)control;
 				Guid events = typeof(AVSIconfClientLib.IAVSIconfClientEvents).GUID;
 				((IConnectionPointContainer)control).FindConnectionPoint(ref events, out connectionPoint);
-				eventMulticaster = new AxDRAMEVANIconfClientEventMulticaster(this);
+				eventMulticaster = new AxAVSIconfClientEventMulticaster(this);
 				connectionPoint.Advise(eventMulticaster, out cookie);
 			}
 			return ocx;

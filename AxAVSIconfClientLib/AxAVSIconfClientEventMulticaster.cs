@@ -6,52 +6,46 @@ namespace AxAVSIconfClientLib
 {
 	/// <summary>
 	///Wrapper for interface 'IAVSIconfClientEvents' which contains more than one event. The user can register for the events 
-	///he needs from the interface. Interface for all events located in library 'DRAMEVANIconfClient'
+	///he needs from the interface. Interface for all events located in library 'AVSIconfClientLib'
 	/// </summary>
 	[ClassInterface(ClassInterfaceType.None)]
-	public class AxDRAMEVANIconfClientEventMulticaster : AVSIconfClientLib.IAVSIconfClientEvents
+	public class AxAVSIconfClientEventMulticaster : AVSIconfClientLib.IAVSIconfClientEvents
 	{
 		#region Member variables
 		private AxAVSIconfClient parent;
 		#endregion Member variables
 
 		#region Constructor
-		public AxDRAMEVANIconfClientEventMulticaster(AxAVSIconfClient parent)
+		public AxAVSIconfClientEventMulticaster(AxAVSIconfClient parent)
 		{
 			this.parent = parent;
 		}
 		#endregion Constructor
 		
-		#region DRAMEVANIconfClientEvents Members
+		#region IAVSIconfClientEvents Members
 		public virtual void OnActivate()
 		{
-			EventArgs ev0Args = new EventArgs();
-			parent.RaiseOnOnActivate(parent, ev0Args);
+			parent.RaiseOnOnActivate(parent, new EventArgs());
 		}
 		public virtual void OnClick()
 		{
-			EventArgs ev1Args = new EventArgs();
-			parent.RaiseOnOnClick(parent, ev1Args);
+			parent.RaiseOnOnClick(parent, new EventArgs());
 		}
 		public virtual void OnCreate()
 		{
-			EventArgs ev2Args = new EventArgs();
-			parent.RaiseOnOnCreate(parent, ev2Args);
+			parent.RaiseOnOnCreate(parent, new EventArgs());
 		}
 		public virtual void OnDblClick()
 		{
-			EventArgs ev3Args = new EventArgs();
-			parent.RaiseOnOnDblClick(parent, ev3Args);
+			parent.RaiseOnOnDblClick(parent, new EventArgs());
 		}
 		public virtual void OnDestroy()
 		{
-			EventArgs ev4Args = new EventArgs();
-			parent.RaiseOnOnDestroy(parent, ev4Args);
+			parent.RaiseOnOnDestroy(parent, new EventArgs());
 		}
 		public virtual void OnDeactivate()
 		{
-			EventArgs ev5Args = new EventArgs();
-			parent.RaiseOnOnDeactivate(parent, ev5Args);
+			parent.RaiseOnOnDeactivate(parent, new EventArgs());
 		}
 		public virtual void OnKeyPress(ref short key)
 		{
@@ -62,39 +56,33 @@ namespace AxAVSIconfClientLib
 		}
 		public virtual void OnPaint()
 		{
-			EventArgs ev7Args = new EventArgs();
-			parent.RaiseOnOnPaint(parent, ev7Args);
+			parent.RaiseOnOnPaint(parent, new EventArgs());
 		}
 
         public virtual void OnChatMessageReceived(string chatMessage)
         {
-            IAVSIconfClientEvents_OnChatMessageReceivedEvent ev8Args = new IAVSIconfClientEvents_OnChatMessageReceivedEvent(chatMessage);
-            parent.RaiseOnOnChatMessageReceived(parent, ev8Args);
+            parent.RaiseOnOnChatMessageReceived(parent, new IAVSIconfClientEvents_OnChatMessageReceivedEvent(chatMessage));
         }
         
         public virtual void OnClientDisconnect()
         {
-            EventArgs ev9Args = new EventArgs();
-            parent.RaiseOnOnClientDisconnect(parent, ev9Args);
+            parent.RaiseOnOnClientDisconnect(parent, new EventArgs());
         }
         
         public virtual void OnClientConnect(string remoteAddress)
         {
-            IAVSIconfClientEvents_OnClientConnectEvent ev10Args = new IAVSIconfClientEvents_OnClientConnectEvent(remoteAddress);
-            parent.RaiseOnOnClientConnect(parent, ev10Args);
+            parent.RaiseOnOnClientConnect(parent, new IAVSIconfClientEvents_OnClientConnectEvent(remoteAddress));
         }
 
         public virtual void OnImageCaptured(string filename)
         {
-            IAVSIconfClientEvents_OnImageCapturedEvent ev11Args = new IAVSIconfClientEvents_OnImageCapturedEvent(filename);
-            parent.RaiseOnOnImageCaptured(parent, ev11Args);
+            parent.RaiseOnOnImageCaptured(parent, new IAVSIconfClientEvents_OnImageCapturedEvent(filename));
         }
         public virtual void OnConnectionRequestResponse(bool accepted)
         {
-            IAVSIconfClientEvents_OnConnectionRequestResponseEvent ev12Args = new IAVSIconfClientEvents_OnConnectionRequestResponseEvent(accepted);
-            parent.RaiseOnOnConnectionRequestResponse(parent, ev12Args);
+            parent.RaiseOnOnConnectionRequestResponse(parent, new IAVSIconfClientEvents_OnConnectionRequestResponseEvent(accepted));
         }
-        #endregion DRAMEVANIconfClientEvents Members
+        #endregion IAVSIconfClientEvents Members
 	}
 
     // event definition: OnChatMessageReceived 

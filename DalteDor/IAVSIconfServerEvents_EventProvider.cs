@@ -4,7 +4,6 @@ namespace DalteDor {
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
     using System.Collections;
-    using DalteDor;
 
 
     internal sealed partial class IAVSIconfServerEvents_EventProvider : IAVSIconfServerEvents_Event, IDisposable {
@@ -14,16 +13,10 @@ namespace DalteDor {
         private IConnectionPoint m_ConnectionPoint;
 
         private void Init() {
-            IConnectionPoint tmp;
-
             // Locate an IConnectionPoint implementation that supports events of our
             // interest that is exposed by the COM object.
-            Guid g = new Guid(new Byte[] { 
-                                0xd2, 0xcf, 0xdc, 0xe3, 0x32, 0x51, 0x46, 0x46, 0x9c, 0xfc, 0x23, 0xad, 0xdf, 0xbc, 0x6d, 0x79
-                            });
-            m_ConnectionPointContainer.FindConnectionPoint(ref g, out tmp);
-    
-            m_ConnectionPoint = (IConnectionPoint) tmp;    
+            Guid g = typeof(IAVSIconfServerEvents).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref g, out m_ConnectionPoint);
 
             // Create the list to store the event sink helpers.
             m_aEventSinkHelpers = new ArrayList();

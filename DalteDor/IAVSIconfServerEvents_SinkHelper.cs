@@ -87,9 +87,9 @@ namespace DalteDor {
             }
         }
         
-        public void OnKeyPress(ref short pnkey) {
+        public void OnKeyPress(ref short Key) {
             if ((this.m_OnKeyPressDelegate != null)) {
-                this.m_OnKeyPressDelegate(ref pnkey);
+                this.m_OnKeyPressDelegate(ref Key);
                 return;
             }
         }
@@ -101,30 +101,30 @@ namespace DalteDor {
             }
         }
         
-        public void OnAuthorizationRequestReceived(string param0, int param1, string param2, bool param3, int param4, int param5, int param6) {
+        public void OnAuthorizationRequestReceived(string ip, int port, string authenticationdata, bool callback, int sockHandle, int callbackPort, int callbackAudioPort) {
             if ((this.m_OnAuthorizationRequestReceivedDelegate != null)) {
-                this.m_OnAuthorizationRequestReceivedDelegate(param0, param1, param2, param3, param4, param5, param6);
+                this.m_OnAuthorizationRequestReceivedDelegate(ip, port, authenticationdata, callback, sockHandle, callbackPort, callbackAudioPort);
                 return;
             }
         }
         
-        public void OnChatMessageReceived(string param0) {
+        public void OnChatMessageReceived(string messageReceived) {
             if ((this.m_OnChatMessageReceivedDelegate != null)) {
-                this.m_OnChatMessageReceivedDelegate(param0);
+                this.m_OnChatMessageReceivedDelegate(messageReceived);
                 return;
             }
         }
         
-        public void OnSocketEvent(string param0, string param1, int param2) {
+        public void OnSocketEvent(string eventName, string remoteAddress, int socketHandle) {
             if ((this.m_OnSocketEventDelegate != null)) {
-                this.m_OnSocketEventDelegate(param0, param1, param2);
+                this.m_OnSocketEventDelegate(eventName, remoteAddress, socketHandle);
                 return;
             }
         }
         
-        public void OnLoginResponse(string username, bool valid, string message) {
+        public void OnLoginResponse(string msg, bool success, string welcomemsg) {
             if ((this.m_OnLoginResponseDelegate != null)) {
-                this.m_OnLoginResponseDelegate(username, valid, message);
+                this.m_OnLoginResponseDelegate(msg, success, welcomemsg);
                 return;
             }
         }
@@ -150,9 +150,9 @@ namespace DalteDor {
             }
         }
         
-        public void OnViewUserStreamResponse(string clientId, string authToken, string targetUsername, string streamIp, string streamPort, string message) {
+        public void OnViewUserStreamResponse(string userid, string videoport, string audioPort, string videosize, string audiocodec, string ip) {
             if ((this.m_OnViewUserStreamResponseDelegate != null)) {
-                this.m_OnViewUserStreamResponseDelegate(clientId, authToken, targetUsername, streamIp, streamPort, message);
+                this.m_OnViewUserStreamResponseDelegate(userid, videoport, audioPort, videosize, audiocodec, ip);
                 return;
             }
         }
