@@ -375,7 +375,7 @@ Partial Public Class dstartvmainform
         quit()
     End Sub
 
-    Private Sub ToolStripStatusLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comportstatus.Click
+    Private Sub comportstatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comportstatus.Click
 
     End Sub
 
@@ -383,7 +383,7 @@ Partial Public Class dstartvmainform
         about.ShowDialog()
     End Sub
 
-    Private Sub StatusStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles fileprogress.ItemClicked
+    Private Sub fileprogress_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles fileprogress.ItemClicked
 
     End Sub
 
@@ -491,7 +491,7 @@ Partial Public Class dstartvmainform
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sendbutton.Click
+    Private Sub sendbutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sendbutton.Click
         ' With ID1 set, the send button starts the video preview instead of sending a still image.
         If ID1 = True Then
             startpreview()
@@ -598,7 +598,7 @@ Partial Public Class dstartvmainform
         Sendbeacon()
     End Sub
 
-    Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles colourtimer.Tick
+    Private Sub colourtimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles colourtimer.Tick
         ' The colour timer fires once, restoring the default beacon button colour and then
         ' stopping itself.
         beaconbutton.BackColor = Color.Empty

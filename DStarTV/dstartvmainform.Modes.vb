@@ -149,7 +149,7 @@ Partial Public Class dstartvmainform
         saveimage()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FAQS.Click
+    Private Sub FAQS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FAQS.Click
         webdialog.ShowDialog()
     End Sub
 
@@ -348,7 +348,7 @@ Partial Public Class dstartvmainform
         saveimage()
     End Sub
 
-    Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolstripoptions.Click
+    Private Sub toolstripoptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolstripoptions.Click
         optionsrun()
     End Sub
 

@@ -274,7 +274,7 @@ Public Class options
     ''' <summary>
     ''' The beacon flag on the main form follows the checkbox live, not only on OK.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles beacon.CheckedChanged
+    Private Sub beacon_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles beacon.CheckedChanged
         If beacon.Checked Then dstartvmainform.beacon = True
         If (beacon.Checked = False) Then dstartvmainform.beacon = False
     End Sub
@@ -334,7 +334,7 @@ Public Class options
         OptionsNotify.Visible = False
     End Sub
 
-    Private Sub GroupBox2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles handshake.Enter
+    Private Sub handshake_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles handshake.Enter
 
     End Sub
 
@@ -438,7 +438,7 @@ Public Class options
         Return Nothing
 
     End Function
-    Private Sub image_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles qualityimage.Click
+    Private Sub qualityimage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles qualityimage.Click
 
     End Sub
 
@@ -487,7 +487,7 @@ Public Class options
 
     End Sub
 
-    Private Sub FolderBrowserDialog1_HelpRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles browsetofolder.HelpRequest
+    Private Sub browsetofolder_HelpRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles browsetofolder.HelpRequest
 
     End Sub
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -515,7 +515,7 @@ Public Class options
 
     End Sub
 
-    Private Sub TextBox1_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ipaddress.TextChanged
+    Private Sub ipaddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ipaddress.TextChanged
 
     End Sub
 
@@ -696,7 +696,7 @@ Public Class options
         LoadVideoSizes(cbVideoSizes)
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAudioCodec.Click
+    Private Sub btnSelectAudioCodec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAudioCodec.Click
         ' The chosen codec string is kept on the main form, and the label shows the codec actually
         ' set.
         dstartvmainform.currentAudioCodecString = dstartvmainform.txvideo.avsSelectAudioCodec
@@ -739,7 +739,7 @@ Public Class options
     ''' <summary>
     ''' ID-1 control is written to the main form as soon as the box changes.
     ''' </summary>
-    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles id1control.CheckedChanged
+    Private Sub id1control_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles id1control.CheckedChanged
         dstartvmainform.id1control = id1control.Checked
     End Sub
 
