@@ -121,7 +121,7 @@ Partial Class dstartvmainform
 
     Public Shared callsign As String
     Public Shared currentmode As String
-    Public Shared k As Integer
+    Public Shared portcount As Integer
     Public Shared liveport As String
     Public Shared connected As Boolean
     Public Shared initsequence As Boolean
@@ -195,8 +195,8 @@ Partial Class dstartvmainform
     Public mycam As New iCam()
     Public Shared webcamon As Boolean
     Public Shared inputstring As Byte
-    Public Shared pa As Byte
-    Public Shared poa As Byte
+    Public Shared preamble As Byte
+    Public Shared postamble As Byte
     Public Shared controller As Byte
     Public Shared txcvr As Byte
     Public Shared command As Byte

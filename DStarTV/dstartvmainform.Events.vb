@@ -52,22 +52,22 @@ Partial Public Class dstartvmainform
         ' The interval is in milliseconds, so 3 minutes gives 3 * 60 * 1000 = 180000.
         beacontimer.Interval = beacontime * 60 * 1000
         sendbutton.Enabled = False
-        k = 1
+        portcount = 1
         ' Probes COM1 to COM24 and moves the splash bar one step per port. ports is filled from
-        ' index 1, so with COM3 and COM5 free, ports(1) = "COM3", ports(2) = "COM5" and k ends at
+        ' index 1, so with COM3 and COM5 free, ports(1) = "COM3", ports(2) = "COM5" and portcount ends at
         ' 3.
         For a = 1 To 24
             splashbox.splashrprogressbar.Increment(1)
             If IsPortAvailable(a) = True Then
-                ports(k) = "COM" & a
-                k = k + 1
+                ports(portcount) = "COM" & a
+                portcount = portcount + 1
             End If
         Next a
         splashbox.Close()
-        ' k now holds the number of ports found (3 - 1 = 2 in the example), and ports(1) is the
+        ' portcount now holds the number of ports found (3 - 1 = 2 in the example), and ports(1) is the
         ' fallback used further down.
-        k = k - 1
-        If k = 0 Then
+        portcount = portcount - 1
+        If portcount = 0 Then
             MsgBox("No Com ports!!", MsgBoxStyle.Critical, AcceptButton)
             Close()
             Dispose()
@@ -147,7 +147,7 @@ Partial Public Class dstartvmainform
             blocksize = 256
         End Try
 
-        Dim bconvert As String
+        Dim portnumber As String
         Try
             liveport = GetSetting("DStarTV", "mainsettings", "comms", "")
         Catch ex As Exception
@@ -289,10 +289,10 @@ Partial Public Class dstartvmainform
         End If
 
         ' Strips the "COM" prefix so the number can be rechecked, e.g. "COM7" gives "7".
-        bconvert = Mid(liveport, 4)
+        portnumber = Mid(liveport, 4)
 
         ' A saved port that is no longer present falls back to the first port found.
-        If IsPortAvailable(Val(bconvert)) = False Then
+        If IsPortAvailable(Val(portnumber)) = False Then
             MsgBox("Warning : Default COM port changed", MsgBoxStyle.Critical)
             liveport = ports(1)
         End If
@@ -437,7 +437,7 @@ Partial Public Class dstartvmainform
         ' imagesize holds the JPEG byte count. A VB array bound is inclusive, so bArr has one more
         ' element than the stream length.
         imagesize = scan.Length                     ' Read the size of the image from the length of the stream
-        Dim brh As Integer = scan.Read(bArr, 0, imagesize)        ' writes the image to a byte array The memory stream already contains the image
+        scan.Read(bArr, 0, imagesize)        ' writes the image to a byte array The memory stream already contains the image
         scan.Seek(0, SeekOrigin.Begin)                    ' the read left the stream at its end, where no image can be read
         realimage = Bitmap.FromStream(scan)
 

@@ -290,10 +290,10 @@ Partial Public Class dstartvmainform
                 Try
                     ' Reads one frame byte by byte until the byte just stored equals the
                     ' postamble, so the frame fills buffer(1) onward and buffer(0) is never
-                    ' written. poa must already hold the postamble, which every request routine
+                    ' written. postamble must already hold FD, which every request routine
                     ' sets before writing. A read error ends the frame early and is swallowed
                     ' here.
-                    Do While buffer(counter - 1) <> poa 'Format needs to be tested against the preamble at the start and the end so when we see it then we can process the line
+                    Do While buffer(counter - 1) <> postamble 'Format needs to be tested against the preamble at the start and the end so when we see it then we can process the line
                         buffer(counter) = SerialPort1.ReadByte 'Read the byte from the comms port
                         counter += 1 'Increase the loop counter
                     Loop
@@ -371,8 +371,7 @@ Partial Public Class dstartvmainform
                     If command = 4 Or command = 1 Then 'If the frequency returned from the ID-1 relates to a frequency stored in the memory then show which memory channel we are using and get it to the display
                         ' Only the three listed values change id1mode; any other byte keeps the
                         ' previous mode on the display.
-                        Dim MySwitch As String = Hex(buffer(6)) 'Mode
-                        Select Case MySwitch
+                        Select Case Hex(buffer(6)) 'Mode
                             Case "5"
                                 id1mode = "FM"
                             Case "D0"
@@ -512,40 +511,40 @@ Partial Public Class dstartvmainform
 
     'See the ID1 help pdf for a good list of the commands available and set them up here in the same format
     Public Sub requestfrequency() 'Request a frequency
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
         ' id1k is used from index 1, so Write(id1k, 1, 6) sends indexes 1 to 6: FE FE 01 7F 03 FD.
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
+        id1k(1) = preamble 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = preamble
         id1k(3) = txcvr
         id1k(4) = controller
         id1k(5) = &H3 'Get frequency
-        id1k(6) = poa
+        id1k(6) = postamble
         SerialPort1.Write(id1k, 1, 6)
     End Sub
 
     Public Sub requestmode() 'Request a mode (FM, DV, DD)
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
-        id1k(2) = pa
+        id1k(1) = preamble 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(2) = preamble
         id1k(3) = txcvr
         id1k(4) = controller
         id1k(5) = &H4 'Get mode
-        id1k(6) = poa
+        id1k(6) = postamble
         SerialPort1.Write(id1k, 1, 6)
     End Sub
 
     Public Sub getid() 'Get the ID
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
+        id1k(1) = preamble
         ' Fifteen single preambles go out first. The second Write starts at index 2, so address,
         ' controller, command and postamble follow straight after the last of them.
         For counter As Integer = 1 To 15 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
@@ -554,24 +553,24 @@ Partial Public Class dstartvmainform
         id1k(2) = txcvr
         id1k(3) = controller
         id1k(4) = &H19 'Get Firmware
-        id1k(5) = poa
+        id1k(5) = postamble
         SerialPort1.Write(id1k, 2, 4)
         ' The acknowledgement is sent straight after the request without waiting for the reply.
         okack() 'We are done
     End Sub
 
     Public Sub getmycall() 'Get the MYCALL from the ID1
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
-        id1k(2) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(1) = preamble
+        id1k(2) = preamble 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
         id1k(3) = txcvr
         id1k(4) = controller
         id1k(5) = &H1D 'DV cmd
         id1k(6) = &H3 'CSQ settings (to get/set the mycall)
-        id1k(7) = poa
+        id1k(7) = postamble
         ' Each pass writes the frame from index 1, one byte longer than the last: 1+2+...+7 = 28
         ' bytes in all, with the complete frame last.
         For counter As Integer = 1 To 7
@@ -581,11 +580,11 @@ Partial Public Class dstartvmainform
 
 
     Public Sub setpoweron() 'Set power on
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
+        id1k(1) = preamble
         ' Fifteen single preambles with a 17 ms pause each, about 255 ms in all, come before the
         ' power command.
         For counter As Integer = 1 To 15 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
@@ -596,17 +595,17 @@ Partial Public Class dstartvmainform
         id1k(3) = controller
         id1k(4) = &H18 'power
         id1k(5) = &H1
-        id1k(6) = poa
+        id1k(6) = postamble
         ' Writes indexes 2 to 6, 01 7F 18 01 FD, after the last wake-up preamble.
         SerialPort1.Write(id1k, 2, 5)
     End Sub
 
     Public Sub setpoweroff() 'Power ID1 down.
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
+        id1k(1) = preamble
         ' The same wake-up run as power on, but with no pause between preambles.
         For counter As Integer = 1 To 15
             SerialPort1.Write(id1k, 1, 1) 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
@@ -615,16 +614,16 @@ Partial Public Class dstartvmainform
         id1k(3) = controller
         id1k(4) = &H18 'power
         id1k(5) = &H0 'Power off
-        id1k(6) = poa
+        id1k(6) = postamble
         SerialPort1.Write(id1k, 2, 5)
     End Sub
 
     Public Sub readpoweron() 'Get the state of the ID1 power
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
+        id1k(1) = preamble
         For counter As Integer = 1 To 15
             SerialPort1.Write(id1k, 1, 1) 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
         Next
@@ -632,22 +631,22 @@ Partial Public Class dstartvmainform
         id1k(3) = controller
         ' With no data byte after &H18, this asks for the power state instead of setting it.
         id1k(4) = &H18 'power
-        id1k(5) = poa
+        id1k(5) = postamble
         SerialPort1.Write(id1k, 2, 4)
     End Sub
 
     Public Sub allstatus() 'Get the status of different readouts (005, SM1 (antenna 1, antenna 2, tx power control, protection, awc, passedword lock, DC power, temperature)
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
-        id1k(2) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(1) = preamble
+        id1k(2) = preamble 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
         id1k(3) = txcvr
         id1k(4) = controller
         id1k(5) = &H1A 'Command for the status change (SMeter, squelch)
         id1k(6) = &H9 'SM1
-        id1k(7) = poa
+        id1k(7) = postamble
         ' Same pattern as getmycall: 28 bytes in all, with the complete frame last.
         For counter As Integer = 1 To 7
             SerialPort1.Write(id1k, 1, counter)
@@ -655,30 +654,30 @@ Partial Public Class dstartvmainform
     End Sub
 
     Public Sub dcsreadout() 'Get the DCS readout
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
-        id1k(2) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(1) = preamble
+        id1k(2) = preamble 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
         id1k(3) = txcvr
         id1k(4) = controller
         id1k(5) = &H17 'Command for DCS readout
-        id1k(6) = poa
+        id1k(6) = postamble
         SerialPort1.Write(id1k, 1, 6)
     End Sub
 
     Public Sub okack() 'Kind of like saying thats fine to the ID1 and sends it on it's way.
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
-        id1k(2) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+        id1k(1) = preamble
+        id1k(2) = preamble 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
         id1k(3) = txcvr
         id1k(4) = controller
         id1k(5) = &HFB 'This value will send ok ack to other device and let it know we are done.
-        id1k(6) = poa
+        id1k(6) = postamble
         ' Write errors are swallowed so a failed acknowledgement never breaks out of the receive
         ' loop that calls this.
         Try
@@ -692,12 +691,12 @@ Partial Public Class dstartvmainform
         ' about 3 seconds, and the progress bar advances 154 steps. The channel number in id1k(9)
         ' stays below 256.
         For counter As Integer = 0 To 153 Step 1 'Starts from 0 to 153 (which has the last channel saved in - e.g. D6 E6)
-            pa = &HFE 'Get the preamble
-            poa = &HFD 'Get the postamble
+            preamble = &HFE 'Get the preamble
+            postamble = &HFD 'Get the postamble
             controller = &H7F 'Get the address of the controller ("PC")
             txcvr = &H1 'Get the ID1 address
-            id1k(1) = pa
-            id1k(2) = pa 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
+            id1k(1) = preamble
+            id1k(2) = preamble 'ID1 commands are preamble, preamble, tcvr, controller, command, subcommand (if required), postamble
             id1k(3) = txcvr
             id1k(4) = controller
             id1k(5) = &H1A 'Memory channel read command
@@ -705,7 +704,7 @@ Partial Public Class dstartvmainform
             id1k(7) = &H0
             id1k(8) = &H0
             id1k(9) = counter 'load the actual mem channel
-            id1k(10) = poa
+            id1k(10) = postamble
             SerialPort1.Write(id1k, 1, 10)
             id1initdialog.id1progress.Increment(1) 'Initiates the progress bar increment
             delay(20) 'Delay of 20ms
@@ -750,16 +749,16 @@ Partial Public Class dstartvmainform
     End Sub
 
     Private Sub writeid1(ByVal ParamArray body() As Byte) 'Write one frame: preamble, preamble, tcvr, controller, the command and its data, postamble
-        pa = &HFE 'Get the preamble
-        poa = &HFD 'Get the postamble
+        preamble = &HFE 'Get the preamble
+        postamble = &HFD 'Get the postamble
         controller = &H7F 'Get the address of the controller ("PC")
         txcvr = &H1 'Get the ID1 address
-        id1k(1) = pa
-        id1k(2) = pa
+        id1k(1) = preamble
+        id1k(2) = preamble
         id1k(3) = txcvr
         id1k(4) = controller
         body.CopyTo(id1k, 5)
-        id1k(5 + body.Length) = poa
+        id1k(5 + body.Length) = postamble
         SerialPort1.Write(id1k, 1, 5 + body.Length)
     End Sub
 

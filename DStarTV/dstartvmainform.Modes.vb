@@ -7,7 +7,6 @@ Partial Public Class dstartvmainform
 
     Private Sub sendimagetotarget()
         Dim buffer() As Byte
-        Dim length As Integer
         Dim done As Boolean
         Dim memstream As New System.IO.MemoryStream
         Dim myImageCodecInfo As Imaging.ImageCodecInfo
@@ -47,13 +46,12 @@ Partial Public Class dstartvmainform
         ' keeps the true JPEG length.
         ReDim buffer(memstream.Length)
         imagesize = memstream.Length
-        length = memstream.Read(buffer, 0, imagesize)
+        memstream.Read(buffer, 0, imagesize)
         ' The read left the stream at its end, where no image can be read.
         memstream.Seek(0, SeekOrigin.Begin)
         realimage = Bitmap.FromStream(memstream)
         '*******get the fully compressed imaage to send*****
         imagestore = buffer
-        alreadyconnected = connected
         '****remember if already connected so it is not forced closed if receiving while sending*****
         alreadyconnected = connected
         Try
@@ -217,9 +215,9 @@ Partial Public Class dstartvmainform
                 brushcolour = Brushes.Black
             End If
             Dim drawfont As Font
-            Dim drawtext As SizeF = New SizeF
+            Dim drawtext As SizeF
 
-            drawfont = New Font(overlaytextfont, CType(overlaytextsize, Single))
+            drawfont = New Font(overlaytextfont, overlaytextsize)
             ' The size is measured with the plain font, while the text is drawn with fontstyle
             ' applied.
             drawtext = textpaint.MeasureString(overlaytext, drawfont)
@@ -239,7 +237,7 @@ Partial Public Class dstartvmainform
                     linex = 120 - (drawtext.Width / 2)
             End Select
 
-            textpaint.DrawString(overlaytext, New Font(overlaytextfont, CType(overlaytextsize, Single), fontstyle), brushcolour, CType(linex, Single), CType(liney, Single))
+            textpaint.DrawString(overlaytext, New Font(overlaytextfont, overlaytextsize, fontstyle), brushcolour, linex, liney)
 
             tximage.Image = modifiedbitmap
             textpaint.Dispose()
@@ -311,7 +309,7 @@ Partial Public Class dstartvmainform
                     sendbutton.Enabled = True
                 End If
             Catch ex As Exception
-                MsgBox("Error with image", 16)
+                MsgBox("Error with image", MsgBoxStyle.Critical)
             End Try
         End If
     End Sub

@@ -136,7 +136,6 @@ Partial Public Class dstartvmainform
         Dim Imagechecking As String
         Dim crccheck As String
         Dim rxblockcheck2 As String
-        Dim rxblockcheck3 As String
         Dim counter2 As Integer
         Dim sequence As Integer
         Dim newimage As String
@@ -291,18 +290,18 @@ Partial Public Class dstartvmainform
                 newimage = rxblockcheck2
                 index1n = InStr(protocolcheckstring, ".") + 1
                 endindex1n = InStr(protocolcheckstring, "-")
-                rxblockcheck3 = Mid(protocolcheckstring, index1n, endindex1n - index1n)
+                crcreceived = Mid(protocolcheckstring, index1n, endindex1n - index1n)
                 ' The check compares text. "X" gives uppercase hex without leading zeros, so
                 ' 0x00AF becomes "AF", and the sender must format it the same way.
                 crccheck = crc16(newimage).ToString("X")
-                If crccheck = rxblockcheck3 Then
+                If crccheck = crcreceived Then
                     rximage = rximage + newimage
                     targetflag = 7
-                    checksumoklabel.Text = "Checksum OK " + rxblockcheck3
+                    checksumoklabel.Text = "Checksum OK " + crcreceived
                 End If
-                If crccheck <> rxblockcheck3 Then
+                If crccheck <> crcreceived Then
                     targetflag = 8
-                    checksumoklabel.Text = "Checksum Error " + Mid(rxblockcheck3, 1, 5) + " Expected " + crccheck
+                    checksumoklabel.Text = "Checksum Error " + Mid(crcreceived, 1, 5) + " Expected " + crccheck
                 End If
 
                 ' The buffer is cleared after both a good and a bad block, so the next block or
@@ -437,13 +436,11 @@ Partial Public Class dstartvmainform
 
 
                 If crcerror = False Then
-                    Dim rximagebytes2() As Byte
-                    rximagebytes2 = rximagebytes
                     protocolcheckstring = ""
                     Dim rximagefolder As String
                     rximagefolder = My.Computer.FileSystem.SpecialDirectories.Temp
                     ' The temp file is overwritten for every image, and autosave copies it out.
-                    My.Computer.FileSystem.WriteAllBytes(rximagefolder + "\rximage.jpg", rximagebytes2, False)
+                    My.Computer.FileSystem.WriteAllBytes(rximagefolder + "\rximage.jpg", rximagebytes, False)
                     ' The name follows the yyyyMMddHHmmss pattern. Two images received in the same
                     ' second get the same name, and CopyFile overwrites the first.
                     autosavefilename = DateTime.Now.Year & DateTime.Now.Month.ToString.PadLeft(2, "0") & DateTime.Now.Day.ToString.PadLeft(2, "0") & DateTime.Now.Hour.ToString.PadLeft(2, "0") & DateTime.Now.Minute.ToString.PadLeft(2, "0") & DateTime.Now.Second.ToString.PadLeft(2, "0")
@@ -457,7 +454,7 @@ Partial Public Class dstartvmainform
                     End Try
 
                     Try
-                        rximage2 = NewBitmapimage(rximagebytes2)
+                        rximage2 = NewBitmapimage(rximagebytes)
                         receivebox.Image = rximage2
                         dateTimeInfo = DateTime.Now
                         rxcallsignbox.Text = rxcallsign + " " + CStr(dateTimeInfo)
@@ -571,17 +568,15 @@ Partial Public Class dstartvmainform
 
         If targetflag = 9 Then
             cancelrxbutton.Enabled = False
-            Dim rximagebytes2() As Byte
             Try
                 rximage = checkrx(rximage)
 
                 rximagebytes = Convert.FromBase64String(rximage)
-                rximagebytes2 = rximagebytes
                 protocolcheckstring = ""
                 Dim rximagefolder As String
                 rximagefolder = My.Computer.FileSystem.SpecialDirectories.Temp
-                My.Computer.FileSystem.WriteAllBytes(rximagefolder + "\rximage.jpg", rximagebytes2, False)
-                rximage2 = NewBitmapimage(rximagebytes2)
+                My.Computer.FileSystem.WriteAllBytes(rximagefolder + "\rximage.jpg", rximagebytes, False)
+                rximage2 = NewBitmapimage(rximagebytes)
                 autosavefilename = DateTime.Now.Year & DateTime.Now.Month.ToString.PadLeft(2, "0") & DateTime.Now.Day.ToString.PadLeft(2, "0") & DateTime.Now.Hour.ToString.PadLeft(2, "0") & DateTime.Now.Minute.ToString.PadLeft(2, "0") & DateTime.Now.Second.ToString.PadLeft(2, "0")
                 autosavefilename = autosavefilename + ".jpg"
                 Try
@@ -610,7 +605,6 @@ Partial Public Class dstartvmainform
             rxdata = ""
             rximagebytes = Nothing
             bufferarray = ""
-            rximagebytes2 = Nothing
             protocolcheckstring = ""
             cancelrxbutton.Enabled = False
             rxing = False

@@ -18,7 +18,7 @@ Public Class options
         Dim i As Integer
         Dim selectedcomport As Integer
         ' The main form's ports array is read from index 1 to k.
-        For i = 1 To dstartvmainform.k
+        For i = 1 To dstartvmainform.portcount
             comport.Items.Add(dstartvmainform.ports(i))
             If dstartvmainform.ports(i) = dstartvmainform.liveport Then
                 selectedcomport = i
