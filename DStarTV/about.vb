@@ -20,7 +20,6 @@ Public Class about
     End Sub
 
     Private Sub about_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Version2 As [String] = [String].Format(My.Application.Info.Version.ToString())
-        version.Text = Version2
+        version.Text = My.Application.Info.Version.ToString()
     End Sub
 End Class

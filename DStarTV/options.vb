@@ -17,7 +17,7 @@ Public Class options
         comport.BeginUpdate()
         Dim i As Integer
         Dim selectedcomport As Integer
-        ' The main form's ports array is read from index 1 to k.
+        ' The main form's ports array is read from index 1 to portcount.
         For i = 1 To dstartvmainform.portcount
             comport.Items.Add(dstartvmainform.ports(i))
             If dstartvmainform.ports(i) = dstartvmainform.liveport Then
@@ -43,9 +43,7 @@ Public Class options
 
 
         overlaytextcheckbox.Checked = dstartvmainform.overlaytextcheck
-        Dim poschoice As String
-        poschoice = dstartvmainform.position
-        Select Case poschoice
+        Select Case dstartvmainform.position
             Case "top"
                 toppostition.Checked = True
             Case "middle"
