@@ -96,7 +96,7 @@ Partial Public Class dstartvmainform
     End Sub
 
     Public Function crc16(ByVal txt As String) As Long
-        '***calculate crc value for connecttocallsign****
+        '***calculate the crc16 of txt****
         Dim lngpos As Integer
         Dim lngbit As Integer
         ' Starts at 65535 (0xFFFF) and uses 40961 (0xA001), the bit-reversed form of polynomial

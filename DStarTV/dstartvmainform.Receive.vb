@@ -119,30 +119,21 @@ Partial Public Class dstartvmainform
         Dim crcerror As Boolean
         Dim indexc As Integer
         Dim endindexc As Integer
-        Dim indexb As Integer
-        Dim endindexb As Integer
         Dim counter As Integer
         Dim crcreceived As String
-        Dim iindex As Integer
-        Dim iendindex As Integer
-        Dim indexs As Integer
-        Dim endindexs As Integer
 
         Dim index1n As Integer
         Dim endindex1n As Integer
         Dim newcallsign As String
 
         'Declare checking variables
-        Dim Imagechecking As String
         Dim crccheck As String
         Dim rxblockcheck2 As String
-        Dim counter2 As Integer
         Dim sequence As Integer
         Dim newimage As String
         Dim rximagebytes() As Byte
         Dim bufferarray As String
         Dim rximage2 As System.Drawing.Bitmap
-        Dim databytes(100000) As String
         Dim counter3 As Integer
 
         rxdata = ""
@@ -350,11 +341,7 @@ Partial Public Class dstartvmainform
                     validdata = 2
 
                     Try
-                        Dim startindex As Integer
-                        Dim lengthindex As Integer
                         Dim callsignendindex As Integer
-                        Dim repeatercallsignindex As Integer
-                        Dim repeatercallsignendindex As Integer
 
 
                         rxheader = Mid(rxheader, 1, 25)

@@ -29,7 +29,6 @@ Public Class sendprogressdialog
     End Sub
 
     Public Sub sendimage()
-        Dim filelines(100000) As String 'our lines from thr file whcih we'll send via UART
         sendport.Open()
         Dim fulllength As Integer = Len(sendlines)
         Me.Invoke(Sub() progress.Maximum = fulllength)
