@@ -128,12 +128,11 @@ Partial Public Class dstartvmainform
 
         'Declare checking variables
         Dim crccheck As String
-        Dim rxblockcheck2 As String
         Dim sequence As Integer
         Dim newimage As String
         Dim rximagebytes() As Byte
         Dim bufferarray As String
-        Dim rximage2 As System.Drawing.Bitmap
+        Dim rxbitmap As System.Drawing.Bitmap
         Dim counter3 As Integer
 
         rxdata = ""
@@ -273,12 +272,10 @@ Partial Public Class dstartvmainform
         If targetflag = 6 And InStr(protocolcheckstring, "-") Then
             Try
                 ' The sequence number is the text before the first "\".
-                rxblockcheck2 = Mid(protocolcheckstring, 1, InStr(protocolcheckstring, "\") - 1)
-                sequence = Convert.ToInt32(rxblockcheck2)
+                sequence = Convert.ToInt32(Mid(protocolcheckstring, 1, InStr(protocolcheckstring, "\") - 1))
                 ' The block data is exactly rxblocksize characters after the "\". Base64 never
                 ' contains "." or "-", so the first "." and "-" after it mark the CRC.
-                rxblockcheck2 = Mid(protocolcheckstring, InStr(protocolcheckstring, "\") + 1, rxblocksize)
-                newimage = rxblockcheck2
+                newimage = Mid(protocolcheckstring, InStr(protocolcheckstring, "\") + 1, rxblocksize)
                 index1n = InStr(protocolcheckstring, ".") + 1
                 endindex1n = InStr(protocolcheckstring, "-")
                 crcreceived = Mid(protocolcheckstring, index1n, endindex1n - index1n)
@@ -441,8 +438,8 @@ Partial Public Class dstartvmainform
                     End Try
 
                     Try
-                        rximage2 = NewBitmapimage(rximagebytes)
-                        receivebox.Image = rximage2
+                        rxbitmap = NewBitmapimage(rximagebytes)
+                        receivebox.Image = rxbitmap
                         dateTimeInfo = DateTime.Now
                         rxcallsignbox.Text = rxcallsign + " " + CStr(dateTimeInfo)
 
@@ -563,7 +560,7 @@ Partial Public Class dstartvmainform
                 Dim rximagefolder As String
                 rximagefolder = My.Computer.FileSystem.SpecialDirectories.Temp
                 My.Computer.FileSystem.WriteAllBytes(rximagefolder + "\rximage.jpg", rximagebytes, False)
-                rximage2 = NewBitmapimage(rximagebytes)
+                rxbitmap = NewBitmapimage(rximagebytes)
                 autosavefilename = DateTime.Now.Year & DateTime.Now.Month.ToString.PadLeft(2, "0") & DateTime.Now.Day.ToString.PadLeft(2, "0") & DateTime.Now.Hour.ToString.PadLeft(2, "0") & DateTime.Now.Minute.ToString.PadLeft(2, "0") & DateTime.Now.Second.ToString.PadLeft(2, "0")
                 autosavefilename = autosavefilename + ".jpg"
                 Try
@@ -575,7 +572,7 @@ Partial Public Class dstartvmainform
                 End Try
 
                 Try
-                    receivebox.Image = rximage2
+                    receivebox.Image = rxbitmap
                 Catch ex As Exception
                     rxcallsign = "Sequence error"
                 End Try
